@@ -1,0 +1,144 @@
+Namespace DrawMarker
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class BA022_Frm_吊掛盒型二
+    Inherits DrawMakerFrmBas1
+
+    'Form 覆寫 Dispose 以清除元件清單。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    '為 Windows Form 設計工具的必要項
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下為 Windows Form 設計工具所需的程序
+    '可以使用 Windows Form 設計工具進行修改。
+    '請不要使用程式碼編輯器進行修改。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+    Me.GroupBox2 = New System.Windows.Forms.GroupBox
+    Me.RadioButton6 = New System.Windows.Forms.RadioButton
+    Me.RadioButton5 = New System.Windows.Forms.RadioButton
+    Me.GroupBox1 = New System.Windows.Forms.GroupBox
+    Me.RadioButton9 = New System.Windows.Forms.RadioButton
+    Me.RadioButton7 = New System.Windows.Forms.RadioButton
+    Me.RadioButton8 = New System.Windows.Forms.RadioButton
+    Me.GroupBox2.SuspendLayout()
+    Me.GroupBox1.SuspendLayout()
+    Me.SuspendLayout()
+    '
+    'GroupBox2
+    '
+    Me.GroupBox2.Controls.Add(Me.RadioButton6)
+    Me.GroupBox2.Controls.Add(Me.RadioButton5)
+    Me.GroupBox2.Location = New System.Drawing.Point(592, 385)
+    Me.GroupBox2.Name = "GroupBox2"
+    Me.GroupBox2.Size = New System.Drawing.Size(197, 37)
+    Me.GroupBox2.TabIndex = 100
+    Me.GroupBox2.TabStop = False
+    Me.GroupBox2.Text = "蓋子"
+    Me.GroupBox2.Visible = False
+    '
+    'RadioButton6
+    '
+    Me.RadioButton6.AutoSize = True
+    Me.RadioButton6.ImeMode = System.Windows.Forms.ImeMode.NoControl
+    Me.RadioButton6.Location = New System.Drawing.Point(98, 15)
+    Me.RadioButton6.Name = "RadioButton6"
+    Me.RadioButton6.Size = New System.Drawing.Size(71, 16)
+    Me.RadioButton6.TabIndex = 1
+    Me.RadioButton6.Text = "蓋子同邊"
+    Me.RadioButton6.UseVisualStyleBackColor = True
+    '
+    'RadioButton5
+    '
+    Me.RadioButton5.AutoSize = True
+    Me.RadioButton5.Checked = True
+    Me.RadioButton5.ImeMode = System.Windows.Forms.ImeMode.NoControl
+    Me.RadioButton5.Location = New System.Drawing.Point(14, 15)
+    Me.RadioButton5.Name = "RadioButton5"
+    Me.RadioButton5.Size = New System.Drawing.Size(83, 16)
+    Me.RadioButton5.TabIndex = 0
+    Me.RadioButton5.TabStop = True
+    Me.RadioButton5.Text = "蓋子不同邊"
+    Me.RadioButton5.UseVisualStyleBackColor = True
+    '
+    'GroupBox1
+    '
+    Me.GroupBox1.Controls.Add(Me.RadioButton9)
+    Me.GroupBox1.Controls.Add(Me.RadioButton7)
+    Me.GroupBox1.Controls.Add(Me.RadioButton8)
+    Me.GroupBox1.Location = New System.Drawing.Point(681, 375)
+    Me.GroupBox1.Name = "GroupBox1"
+    Me.GroupBox1.Size = New System.Drawing.Size(408, 53)
+    Me.GroupBox1.TabIndex = 99
+    Me.GroupBox1.TabStop = False
+    Me.GroupBox1.Text = "樣式"
+    Me.GroupBox1.Visible = False
+    '
+    'RadioButton9
+    '
+    Me.RadioButton9.AutoSize = True
+    Me.RadioButton9.ImeMode = System.Windows.Forms.ImeMode.NoControl
+    Me.RadioButton9.Location = New System.Drawing.Point(255, 25)
+    Me.RadioButton9.Name = "RadioButton9"
+    Me.RadioButton9.Size = New System.Drawing.Size(59, 16)
+    Me.RadioButton9.TabIndex = 2
+    Me.RadioButton9.Text = "糊底盒"
+    Me.RadioButton9.UseVisualStyleBackColor = True
+    '
+    'RadioButton7
+    '
+    Me.RadioButton7.AutoSize = True
+    Me.RadioButton7.Checked = True
+    Me.RadioButton7.ImeMode = System.Windows.Forms.ImeMode.NoControl
+    Me.RadioButton7.Location = New System.Drawing.Point(16, 25)
+    Me.RadioButton7.Name = "RadioButton7"
+    Me.RadioButton7.Size = New System.Drawing.Size(59, 16)
+    Me.RadioButton7.TabIndex = 1
+    Me.RadioButton7.TabStop = True
+    Me.RadioButton7.Text = "插底盒"
+    Me.RadioButton7.UseVisualStyleBackColor = True
+    '
+    'RadioButton8
+    '
+    Me.RadioButton8.AutoSize = True
+    Me.RadioButton8.ImeMode = System.Windows.Forms.ImeMode.NoControl
+    Me.RadioButton8.Location = New System.Drawing.Point(131, 25)
+    Me.RadioButton8.Name = "RadioButton8"
+    Me.RadioButton8.Size = New System.Drawing.Size(59, 16)
+    Me.RadioButton8.TabIndex = 0
+    Me.RadioButton8.Text = "蓋底盒"
+    Me.RadioButton8.UseVisualStyleBackColor = True
+    '
+    'BA022_Frm_吊掛盒型二
+    '
+    Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+    Me.ClientSize = New System.Drawing.Size(727, 472)
+    Me.Controls.Add(Me.GroupBox2)
+    Me.Controls.Add(Me.GroupBox1)
+    Me.Name = "BA022_Frm_吊掛盒型二"
+    Me.Text = "吊掛盒型二"
+    Me.Controls.SetChildIndex(Me.GroupBox1, 0)
+    Me.Controls.SetChildIndex(Me.GroupBox2, 0)
+    Me.GroupBox2.ResumeLayout(False)
+    Me.GroupBox2.PerformLayout()
+    Me.GroupBox1.ResumeLayout(False)
+    Me.GroupBox1.PerformLayout()
+    Me.ResumeLayout(False)
+
+  End Sub
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton9 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton7 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton8 As System.Windows.Forms.RadioButton
+
+End Class
+End Namespace
