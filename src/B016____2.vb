@@ -2,12 +2,10 @@ Namespace DrawMarker
 Partial Public Class B016天地蓋盒frm
     Inherits System.Windows.Forms.Form
 
-    Dim Ay() As Single  '宣告雷射機刀路變數
     Dim YC As Single
 
     Dim hem As Single               '宣告外框漏出襯底大小為浮點數
 
-    Dim KLineY() As Single   '宣告布林集合刀路變數為浮點數
 
     ''' <summary>
     ''' Traces one model's outline as one curve, from point 1 back to point 91, which is the same

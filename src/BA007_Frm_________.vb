@@ -122,7 +122,7 @@ Public Class BA007_Frm_一體成型手提盒型二
     '
     '計算A
     '
-    Public Overrides Function 計算A(ByVal Model_W1 As Single, ByVal Model_H1 As Single, ByRef pmw As Single, ByRef pmh As Single, ByRef LIN1 As Single, ByRef PAPER1 As Single, Optional ByVal isPicture As Boolean = True) As Integer
+    Public Overrides Function 計算A(ByVal Model_W1 As Single, ByVal Model_H1 As Single, ByRef pmw As Single, ByRef pmh As Single, ByRef LIN1 As Single, ByRef PAPER1 As Single, ByVal isPicture As Boolean) As Integer
         S_tanSize_H = Val(TxtTonWd.Text) / 10
         S_tanSize_W = Val(TxtTonHd.Text) / 10
         ' With no thickness option checked, A_Size keeps its previous value.

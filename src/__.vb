@@ -3,10 +3,6 @@ Namespace DrawMarker
 Partial Public Class B016天地蓋盒frm
     Inherits System.Windows.Forms.Form
 
-    Dim PaperSizeA As Single
-    Dim IstCarSize, InsertSize As Single                '   紙箱厚度   
-    Dim SH1, SH2, A_Size, B_Size, SR1 As Single
-    Dim Wid_size, Heig_size, Movex, Movey, Gap_W, Gap_H As Single
     Dim InitFlage As Boolean
 
     Dim TurnTo_Flage As Boolean

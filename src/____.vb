@@ -24,7 +24,7 @@ Module mod_單位轉換
    ''' Pos is the number of decimal places; zero or less gives a whole number. All callers here pass
    ''' Pos1 as 0.
    ''' </summary>
-   Function RoundA(ByVal num As Double, ByVal Pos As Integer, ByVal Pos1 As Integer) As Double
+   Function RoundA(ByVal num As Double, ByVal Pos As Integer, Optional ByVal Pos1 As Integer = 0) As Double
        Dim Formula As String, I As Integer, T As Integer, L As Integer, L1 As Integer
 
        If num = 0 Then RoundA = 0

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Namespace DrawMarker
-Module mainModule
+Partial Module mainModule
     Public Function 圓角方框(ByVal X As Single, ByVal Y As Single, ByVal H As Single, ByVal W As Single, ByVal Rage As Single)
         Dim PP As Object
         ' All coordinates in this module are in centimetres, so the unit must be set before any
