@@ -47,7 +47,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\DrawMaker.mdb")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=|DataDirectory|/DrawMaker.db;Version=3;FailIfMissing=True")>  _
         Public ReadOnly Property DrawMakerConnectionString() As String
             Get
                 Return CType(Me("DrawMakerConnectionString"),String)
