@@ -182,7 +182,7 @@ Public Class O005水晶按鈕frm
         pShapeRange = Draw.ActiveSelectionRange
         pShapeRange.SetOutlineProperties(0.0)
 
-        Draw.ActiveDocument.ReferencePoint = Draw.cdrReferencePoint.cdrBottomMiddle
+        Draw.ActiveDocument.ReferencePoint = cdrBottomMiddle
         Ua(3).Stretch(1.0, 1.097744)
 
 
@@ -200,7 +200,7 @@ Public Class O005水晶按鈕frm
         pShapeRange.SetOutlineProperties(0.0)
         ' The highlight runs from colour set 3 to CMYK white at 90 degrees, so it lightens toward
         ' the top.
-        Ua(1).Fill.ApplyFountainFill(Draw.CreateRGBColor(Val(TxtR3.Text), Val(TxtG3.Text), Val(TxtB3.Text)), Draw.CreateCMYKColor(0, 0, 0, 0), Draw.cdrFountainFillType.cdrLinearFountainFill, 90.0, 0, 10, 50, Draw.cdrFountainFillBlendType.cdrDirectFountainFillBlend)
+        Ua(1).Fill.ApplyFountainFill(Draw.CreateRGBColor(Val(TxtR3.Text), Val(TxtG3.Text), Val(TxtB3.Text)), Draw.CreateCMYKColor(0, 0, 0, 0), cdrLinearFountainFill, 90.0, 0, 10, 50, cdrDirectFountainFillBlend)
         Ua(1).Outline.SetNoOutline()
 
         Ua(0).Fill.UniformColor.RGBAssign(Val(txtR1.Text), Val(txtG1.Text), Val(TxtB1.Text))
@@ -215,14 +215,14 @@ Public Class O005水晶按鈕frm
         Ub = CreateObject("CorelDRAW.Effect")
         ' Twenty steps from the base ellipse to the lower ellipse produce the smooth colour ramp
         ' of the button body.
-        Ub = Ua(0).CreateBlend(Ua(3), 20, Draw.cdrFountainFillBlendType.cdrDirectFountainFillBlend, Draw.cdrBlendMode.cdrBlendSteps, 1.0, 0.0, True, Nothing, False, 0, 0, False)
+        Ub = Ua(0).CreateBlend(Ua(3), 20, cdrDirectFountainFillBlend, cdrBlendSteps, 1.0, 0.0, True, Nothing, False, 0, 0, False)
         Ub.Blend.LinkAcceleration = True
         With Ub.Blend
         End With
 
         ' StartX equals EndX, so the transparency runs vertically from Y 7.87 near the top of the
         ' highlight path to Y 7.39 near its bottom. The highlight therefore fades out downward.
-        With Ua(1).Transparency.ApplyFountainTransparency(0, 100, Draw.cdrFountainFillType.cdrLinearFountainFill, -90.0, 256, 0, 46)
+        With Ua(1).Transparency.ApplyFountainTransparency(0, 100, cdrLinearFountainFill, -90.0, 256, 0, 46)
             .StartX = 2.632799
             .StartY = 7.87328
             .EndX = 2.632799
@@ -238,7 +238,7 @@ Public Class O005水晶按鈕frm
 
         Dim Ud As Object
         Ud = CreateObject("CorelDRAW.Effect")
-        Ud = pShapeRange(1).CreateDropShadow(Draw.cdrDropShadowType.cdrDropShadowFlat, 60, 15, 0.038969, -0.038748, Draw.CreateCMYKColor(0, 0, 0, 50), Draw.cdrFeatherType.cdrFeatherAverage, Draw.cdrEdgeType.cdrEdgeLinear, -45.0, 1, 1)
+        Ud = pShapeRange(1).CreateDropShadow(cdrDropShadowFlat, 60, 15, 0.038969, -0.038748, Draw.CreateCMYKColor(0, 0, 0, 50), cdrFeatherAverage, cdrEdgeLinear, -45.0, 1, 1)
 
         Dim Xl As Single, Xt As Single, Xw As Single, Xh As Single
         pShapeRange = Draw.ActiveSelectionRange
@@ -249,7 +249,7 @@ Public Class O005水晶按鈕frm
 
         pShapeRange = Draw.ActiveSelectionRange
         ' The centre reference point makes the resize scale the group in place.
-        Draw.ActiveDocument.ReferencePoint = Draw.cdrReferencePoint.cdrCenter
+        Draw.ActiveDocument.ReferencePoint = cdrCenter
 
         ' The size box is in tenths of a document unit. For example, 25 gives 2.5, and blank text
         ' gives 0.

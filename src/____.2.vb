@@ -4,7 +4,7 @@ Imports System.Globalization
 
 Namespace DrawMarker
 Public Class 光碟圓標frm
-    Dim lr1 As Object = CreateObject("CorelDRAW.Layer"), doc1 As Object, s1 As Object = CreateObject(" CorelDRAW.Shape"), s2 As Object = CreateObject(" CorelDRAW.Shape")
+    Dim lr1 As Object = CreateObject("CorelDRAW.Layer"), doc1 As Object, s1 As Object = CreateObject("CorelDRAW.Shape"), s2 As Object = CreateObject("CorelDRAW.Shape")
     '------------------------------------------------------------
     Private Sub 光碟圓標frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

@@ -327,7 +327,7 @@ Public Class 卷宗夾摺邊型frm
         S1 = Draw.ActiveSelection.Group
         Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes.All, Draw.ActiveLayer.Shapes.All)
         Dim SH1 As Object
-        SH1 = CreateObject(" CorelDRAW.ShapeRange")
+        SH1 = CreateObject("CorelDRAW.ShapeRange")
         SH1 = Draw.ActiveSelectionRange
         Dim sg2 As Object
         sg2 = SH1.Group

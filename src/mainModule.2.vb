@@ -21,7 +21,7 @@ Partial Module mainModule
         ShapeDimPunkt1 = Draw.CreateSnapPoint(x, y)
         ShapeDimPunkt2 = Draw.CreateSnapPoint(xp2, yP2)
 
-        Draw.ActiveLayer.CreateLinearDimension(Draw.cdrLinearDimensionType.cdrDimensionHorizontal, ShapeDimPunkt1, ShapeDimPunkt2, True, x, y, Draw.cdrDimensionStyle.cdrDimensionStyleDecimal, Units:=Draw.cdrDimensionLinearUnits.cdrDimensionUnitCentimeters) 'erzeugt Bemaßung
+        Draw.ActiveLayer.CreateLinearDimension(cdrDimensionHorizontal, ShapeDimPunkt1, ShapeDimPunkt2, True, x, y, cdrDimensionStyleDecimal, Units:=cdrDimensionUnitCentimeters) 'erzeugt Bemaßung
 
 
 
@@ -57,8 +57,8 @@ Partial Module mainModule
             End Select
             ' CMYK 100,0,100,0 gives the green outline. The label is Arial 12, placed within the
             ' line.
-            ShapeDim = Draw.ActiveLayer.CreateLinearDimension(Draw.cdrLinearDimensionType.cdrDimensionVertical, ShapeDimPunkt1, ShapeDimPunkt2, True, lineheightloc, , Draw.cdrDimensionStyle.cdrDimensionStyleDecimal, _
-            Units:=Draw.cdrDimensionLinearUnits.cdrDimensionUnitCentimeters, Placement:=Draw.cdrDimensionPlacement.cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=dimArrow, TextFont:="Arial", TextSize:=12)
+            ShapeDim = Draw.ActiveLayer.CreateLinearDimension(cdrDimensionVertical, ShapeDimPunkt1, ShapeDimPunkt2, True, lineheightloc, , cdrDimensionStyleDecimal, _
+            Units:=cdrDimensionUnitCentimeters, Placement:=cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=dimArrow, TextFont:="Arial", TextSize:=12)
 
         Catch ex As Exception
         End Try

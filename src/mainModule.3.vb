@@ -20,7 +20,7 @@ Partial Module mainModule
             ' w = 10 it reads 8 cm.
             Sh2 = Draw.CreateSnapPoint(tx, tw)
 
-            lDim = Draw.ActiveLayer.CreateLinearDimension(Draw.cdrLinearDimensionType.cdrDimensionVertical, sh1, Sh2, True, TxtX, TxtY, Draw.cdrDimensionStyle.cdrDimensionStyleDecimal, Units:=Draw.cdrDimensionLinearUnits.cdrDimensionUnitCentimeters, Placement:=Draw.cdrDimensionPlacement.cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=Arr, TextFont:="Arial", TextSize:=12)     '顏色 會有 二個  參數  所以 多一個 是 輪廓  設定
+            lDim = Draw.ActiveLayer.CreateLinearDimension(cdrDimensionVertical, sh1, Sh2, True, TxtX, TxtY, cdrDimensionStyleDecimal, Units:=cdrDimensionUnitCentimeters, Placement:=cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=Arr, TextFont:="Arial", TextSize:=12)     '顏色 會有 二個  參數  所以 多一個 是 輪廓  設定
 
         Catch ex As Exception
 

@@ -82,7 +82,7 @@ Partial Module mainModule
     End Sub
     Sub CreateRectangleB(ByVal X1 As Single, ByVal y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, ByVal Color_C As Integer, ByVal Color_M As Integer, ByVal Color_Y As Integer, ByVal Color_K As Integer)
         圓角方框(X1, y1, X2 - X1, Y2 - y1, 0.0)
-        S1.Outline.SetProperties(0.003, Draw.OutlineStyles(0), Draw.CreateCMYKColor(Color_C, Color_M, Color_Y, Color_K), Draw.ArrowHeads(0), Draw.ArrowHeads(0), False, False, Draw.cdrOutlineLineCaps.cdrOutlineButtLineCaps, Draw.cdrOutlineLineJoin.cdrOutlineMiterLineJoin, 0.0, 100)
+        S1.Outline.SetProperties(0.003, Draw.OutlineStyles(0), Draw.CreateCMYKColor(Color_C, Color_M, Color_Y, Color_K), Draw.ArrowHeads(0), Draw.ArrowHeads(0), False, False, cdrOutlineButtLineCaps, cdrOutlineMiterLineJoin, 0.0, 100)
     End Sub
 
     Public Function 插孔(ByVal X As Single, ByVal Y As Single, ByVal H As Single, ByVal W As Single, ByVal HorV As Integer, Optional ByVal ShapeName As String = "InsterHole")

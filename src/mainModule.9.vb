@@ -53,8 +53,8 @@ Partial Module mainModule
         Arrowhead1 = CreateObject("CorelDRAW.ArrowHead")
         Arrowhead1 = Draw.ArrowHeads(4)
         shpDimLinear = Draw.ActiveLayer. _
-            CreateLinearDimension(Draw.cdrLinearDimensionType.cdrDimensionHorizontal, snapP1, snapP2, True, Txty, TxtX, Draw.cdrDimensionStyle.cdrDimensionStyleDecimal, _
-                        Units:=Draw.cdrDimensionLinearUnits.cdrDimensionUnitCentimeters, Placement:=Draw.cdrDimensionPlacement.cdrDimensionWithinLine, _
+            CreateLinearDimension(cdrDimensionHorizontal, snapP1, snapP2, True, Txty, TxtX, cdrDimensionStyleDecimal, _
+                        Units:=cdrDimensionUnitCentimeters, Placement:=cdrDimensionWithinLine, _
                         OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 0, 0), _
                         Arrows:=Arrowhead1, TextFont:="Arial", TextSize:=10)
     End Sub

@@ -377,7 +377,7 @@ Partial Module mainModule
             text = y - MyD3 - lineheight
         End If
         ' The dimension is horizontal, so it measures only x2 - x1 and labels it in centimetres.
-        Draw.ActiveLayer.CreateLinearDimension(Draw.cdrLinearDimensionType.cdrDimensionHorizontal, MyD1, MyD2, True, , text, Draw.cdrDimensionStyle.cdrDimensionStyleDecimal, Units:=Draw.cdrDimensionLinearUnits.cdrDimensionUnitCentimeters)
+        Draw.ActiveLayer.CreateLinearDimension(cdrDimensionHorizontal, MyD1, MyD2, True, , text, cdrDimensionStyleDecimal, Units:=cdrDimensionUnitCentimeters)
     End Sub
 
 
