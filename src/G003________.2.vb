@@ -4,9 +4,13 @@ Partial Public Class G003_左右_支架型三frm
 
     Dim swa As Single
     Dim sHa As Single
+    Dim sla As Single
     Dim SW As Single
-    Dim AX() As Single
-    Dim AY() As Single
+    Dim AX(38) As Single
+    Dim AY(38) As Single
+    Dim Wid_Size, Heig_Size, Grip_Size As Single
+    Dim TurnTo_Flage As Boolean
+    Dim AppraiseNumber As Long
 
     Dim A_Size As Single
     Dim H9 As Single

@@ -23,16 +23,16 @@ Partial Public Class G003_左右_支架型三frm
     Private InitFlage As Boolean
 
     Private modl As Integer
-    Private ModpW() As Single
-    Private ModpH() As Single
-    Private Modw() As Integer
-    Private ModH() As Integer
+    Private ModpW(225) As Single
+    Private ModpH(225) As Single
+    Private Modw(225) As Integer
+    Private ModH(225) As Integer
     Private Totalmod As Integer
 
     Private Lin1 As Single
     Private Paper1 As Single
-    Private Lin2() As Single
-    Private Paper2() As Single
+    Private Lin2(225) As Single
+    Private Paper2(225) As Single
 
     Public Sub 格板K線()
         Dim LX(35) As Single
