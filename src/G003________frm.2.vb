@@ -231,7 +231,7 @@ Partial Public Class G003_左右_支架型三frm
         PictureBox2.Image = My.Resources.支架格版3平面圖
 
         InitFlage = True
-        計算()
+        分析()
 
     End Sub
 
