@@ -189,7 +189,7 @@ ErrorSys:
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarT", Format(Now, "yyyy/MM/dd"))
                 DC = TestEncoding(Format(Now, "yyyy/MM/dd"), "23891877DrawStarS")
                 WriteDrawInf("StartD", DC, "CorRec", 1)
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarTe", DC)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarTE", DC)
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "LastT", Format(Now, "yyyy/MM/dd"))
                 LDC = TestEncoding(Format(Now, "yyyy/MM/dd"), "23891877DrawStarL")
                 WriteDrawInf("LastD", LDC, "CorRec", 1)
@@ -248,7 +248,7 @@ ErrorSys:
                 If LTime = "" Or EnTestDay = "" Then
                     My.Computer.Registry.CurrentUser.CreateSubKey("DrawMaker")
                     My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarT", Format(CorrectDay, "yyyy/MM/dd"))
-                    My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarTe", DC)
+                    My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\DrawMaker", "StarTE", DC)
                 End If
                 If DLDC = "" Then WriteDrawInf("StartD", DC, "CorRec", 1)
             End If

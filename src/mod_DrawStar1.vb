@@ -2,7 +2,7 @@ Namespace DrawMarker
 Module mod_DrawStar1
     Public EarX1, EarY1, EarX2, EarY2 As Single '彩色紙的X,Y轉換成真實大小.
     Public AgreeFlag As Boolean
-    Public SoftFunction As Short
+    Public SoftFunction As Global.SoftFunction
     Public LanguageID As String
     Public BlanceTime As Integer '動做繪製時間
     Public Corelvision As String '軟體版本
