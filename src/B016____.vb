@@ -4,8 +4,8 @@ Partial Public Class B016天地蓋盒frm
     Friend WithEvents labModel_H As System.Windows.Forms.Label
     Friend WithEvents labModel_W As System.Windows.Forms.Label
     Dim PaperSize!, PaperSizeA!, IstCarSize!, InsertSize!
-    Dim Ax() As Single, Ay() As Single, SH1!, SH2!, A_Size!, B_Size!, SR1!
-    Dim KLineX() As Single, KLineY() As Single, Wid_size!, Heig_size!, Movex!, Movey!
+    Dim Ax(91) As Single, Ay(91) As Single, SH1!, SH2!, A_Size!, B_Size!, SR1!
+    Dim KLineX(28) As Single, KLineY(28) As Single, Wid_size!, Heig_size!, Movex!, Movey!
     Dim AppraiseNumber As Long, Gap_W!, Gap_H!
     '----各項所需變數
 

@@ -4,18 +4,18 @@ Partial Public Class B016天地蓋盒frm
 
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
 
-    Dim CX() As Single         '線條座標
-    Dim CY() As Single
+    Dim CX(40) As Single        '線條座標
+    Dim CY(40) As Single
     Dim s1                     '操作之圖件
 
 
-    Dim ModpW() As Single   '最適拼版尺寸_W
-    Dim ModpH() As Single   '最適拼版尺寸_H
-    Dim Modw() As Integer   '模切寬
-    Dim ModH() As Integer   '模切高
+    Dim ModpW(230) As Single   '最適拼版尺寸_W
+    Dim ModpH(230) As Single   '最適拼版尺寸_H
+    Dim Modw(230) As Integer   '模切寬
+    Dim ModH(230) As Integer   '模切高
 
-    Dim Lin2() As Single     '每拼一個利用每一拼的面積
-    Dim Paper2() As Single
+    Dim Lin2(230) As Single     '每拼一個利用每一拼的面積
+    Dim Paper2(230) As Single
 
     '===============================================
     '製出K Line
@@ -158,6 +158,38 @@ Partial Public Class B016天地蓋盒frm
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
     End Sub
+    '===============================================
+    '製出摺邊型K Line: HeavenEarthHEMBox 記下的 KLineX/KLineY 1~28 兩兩一條,
+    '再加長邊的摺線(插舌、內襯、漏襯底、外框)與上下插舌摺線
+    Public Sub k_lineHe()
+        Dim i As Integer
+        ' 左側: 插舌, 內襯|漏襯底, 漏襯底|外框, 外框|底
+        CX(1) = Ax(89) : CY(1) = Ay(89) : CX(2) = Ax(86) : CY(2) = Ay(86)
+        CX(3) = Ax(4) : CY(3) = Ay(38) : CX(4) = Ax(80) : CY(4) = Ay(45)
+        CX(5) = Ax(5) : CY(5) = Ay(5) : CX(6) = Ax(79) : CY(6) = Ay(79)
+        CX(7) = Ax(12) : CY(7) = Ay(4) : CX(8) = Ax(72) : CY(8) = Ay(79)
+        ' 右側: 底|外框, 外框|漏襯底, 漏襯底|內襯, 插舌
+        CX(9) = Ax(27) : CY(9) = Ay(4) : CX(10) = Ax(56) : CY(10) = Ay(79)
+        CX(11) = Ax(33) : CY(11) = Ay(33) : CX(12) = Ax(50) : CY(12) = Ay(50)
+        CX(13) = Ax(34) : CY(13) = Ay(38) : CX(14) = Ax(49) : CY(14) = Ay(45)
+        CX(15) = Ax(40) : CY(15) = Ay(40) : CX(16) = Ax(43) : CY(16) = Ay(43)
+        ' 上下插舌
+        CX(17) = Ax(18) : CY(17) = Ay(18) : CX(18) = Ax(21) : CY(18) = Ay(21)
+        CX(19) = Ax(66) : CY(19) = Ay(66) : CX(20) = Ax(63) : CY(20) = Ay(63)
+
+        crv = Draw.ActiveDocument.CreateCurve
+        sX = Draw.ActiveLayer.CreateLineSegment(CX(1), CY(1), CX(1), CY(1))
+        For i = 1 To 27 Step 2
+            LineGO1(KLineX, KLineY, i, i + 1, 1)
+        Next
+        For i = 1 To 19 Step 2
+            LineGO1(CX, CY, i, i + 1, 1)
+        Next
+        sX.Curve.CopyAssign(crv)
+        sX.Fill.ApplyNoFill()
+        SetOutLineColor(1, sX)
+        sX.Name = "Dstr_Boxk_Line"
+    End Sub
     '========================================================
     Public Sub 拼版()
         Dim H_i As Integer          'H方向拼版數
@@ -206,7 +238,7 @@ Partial Public Class B016天地蓋盒frm
     '============================================================
     Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub txtGrip_Size_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtGrip_Size_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGrip_Size.TextChanged
         分析()
     End Sub
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -220,7 +252,7 @@ Partial Public Class B016天地蓋盒frm
         分析()
     End Sub
 
-    Private Sub GroupBox5_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox5_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox5.Enter
     End Sub
 
     Private Sub comPaperUnit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comPaperUnit.Click
@@ -229,7 +261,7 @@ Partial Public Class B016天地蓋盒frm
     Private Sub comPaperUnit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comPaperUnit.SelectedIndexChanged
 
     End Sub
-    Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
         If InitFlage = False Then Exit Sub
         ' The list index is offset by one because the layout arrays are read from element 1. With
         ' nothing selected, SelectedIndex is -1 and element 0 is read.
@@ -239,21 +271,21 @@ Partial Public Class B016天地蓋盒frm
         labLin.Text = Lin2(ListBox1.SelectedIndex + 1)
         labPaper.Text = Paper2(ListBox1.SelectedIndex + 1)
     End Sub
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
     End Sub
     Private Sub txtAppraiseNumber_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAppraiseNumber.TextChanged
         分析()
     End Sub
-    Private Sub combPrintName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combPrintName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combPrintName.Click
         分析()
     End Sub
-    Private Sub combPrintName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combPrintName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combPrintName.LostFocus
         分析()
     End Sub
-    Private Sub combPrintName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combPrintName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combPrintName.SelectedIndexChanged
         分析()
     End Sub
-    Private Sub combPrintName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub combPrintName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combPrintName.TextChanged
         分析()
     End Sub
 #Region "拼版轉向"
@@ -306,7 +338,84 @@ Partial Public Class B016天地蓋盒frm
         Next
     End Sub
 #End Region
-    Private Sub TabControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    '============================================================
+    Dim modl As Integer, Totalmod As Integer
+    Dim Lin1 As Single, Paper1 As Single
+
+    ''' <summary>
+    ''' 試排 1~15 X 1~15 模 (計算B), 留下印刷機可印的紙大, 以印工+紙張+刀模費最低者為建議;
+    ''' 有勾上蓋時以上蓋尺寸分析, 否則以底盒尺寸。
+    ''' </summary>
+    Public Sub 分析()
+        If InitFlage = False Then Exit Sub
+
+        Dim i, J, II, RL As Integer
+        Dim Flage As Boolean = False
+        Dim str As String
+        Dim Lowprice As Double = 0
+        Dim Price As Double
+        Dim PaperW, PaperH, PrintSize As Single
+        Dim Best As Integer = 0
+        Dim MaxWidth As Single = Val(TexPrintMaxWd.Text)
+        Dim MaxHeight As Single = Val(TexPrintMaxHd.Text)
+        Dim MinWidth As Single = Val(TexPrintMinWd.Text)
+        Dim MinHeight As Single = Val(TexPrintMinHd.Text)
+        If RadioButton5.Checked = False Then RL = 1
+        ListBox1.Items.Clear()
+        II = 0
+        Totalmod = 0
+
+        For i = 1 To 15
+            For J = 1 To 15
+                modl = 計算B(i, J, PaperW, PaperH, Lin1, Paper1, RL)
+                If PaperW <= MaxWidth And PaperH <= MaxHeight And PaperW >= MinWidth And PaperH >= MinHeight Then
+                    II = II + 1
+                    Flage = True
+                    str = PaperW & " X " & PaperH & labPrintUnit.Text & " " & modl & " " & My.Resources.模
+                    ListBox1.Items.Add(str)
+                    ModpW(II) = PaperW
+                    ModpH(II) = PaperH
+                    Modw(II) = i
+                    ModH(II) = J
+                    Lin2(II) = Lin1
+                    Paper2(II) = Paper1
+
+                    PrintSize = Lin1 * 500 + Paper1
+                    Price = 取得印工價格(PrintSize) + 取得紙張費用(PaperW, PaperH, labPrintUnit.Text, PrintSize) + modl * 100
+                    If Lowprice = 0 Or Price < Lowprice Or (Price = Lowprice And modl < Totalmod) Then
+                        Totalmod = modl
+                        ListBox1.Text = str
+                        Lowprice = Price
+                        Best = II
+                    End If
+                End If
+            Next
+        Next
+
+        labModel_W.Text = Modw(Best)
+        labModel_H.Text = ModH(Best)
+        labLin.Text = Lin2(Best)
+        labPaper.Text = Paper2(Best)
+        顯示紙張尺寸(labPrintUnit.Text, comPaperUnit.Text, ModpW(Best), ModpH(Best), LabPaperWd, LabPaperHd)
+
+        LabSuggestionMessage.Text = My.Resources.印刷紙大 & ": " & ModpW(Best) & " X " & ModpH(Best) _
+                                    & " " & labPrintUnit.Text & My.Resources.模數 & ": " & Modw(Best) _
+                                    & " X " & ModH(Best) & " = " & Totalmod & " " & My.Resources.模
+        If Flage = False Then
+            ListBox1.Items.Add(My.Resources.無符合印刷機可印尺寸)
+            ListBox1.Items.Add(My.Resources.確認印刷機尺寸)
+        End If
+    End Sub
+
+    Function 取得印工價格(ByVal printNumber As Double) As Double
+        If printNumber < 1000 Then printNumber = 1000
+        取得印工價格 = Val(印工TableAdapter.GetPrintNumberDoll(printNumber, printNumber).ToString()) * (printNumber / 1000) * 4
+    End Function
+
+    Private Sub 天地蓋盒frm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        StarUp_frm.Show()
+    End Sub
+    Private Sub TabControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.Click
         ' Tabs 1 and 2 rerun 分析 so the layouts are current; only the last tab turns the button
         ' into the draw command.
         Select Case TabControl1.SelectedIndex

@@ -46,12 +46,12 @@ Partial Public Class B016天地蓋盒frm
     ''' </summary>
     Dim doc1
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         StarUp_frm.Show()
         Me.Close()
     End Sub
 
-    Private Sub 天地蓋盒frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 天地蓋盒frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '載入軟體時一併載入印刷工法到Combox控制項內
         Me.印工TableAdapter.Fill(Me.DrawMakerDataSet.印工)
         ' Stays False while the dialog is being set up and becomes True only after the
@@ -85,7 +85,7 @@ Partial Public Class B016天地蓋盒frm
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Button1 steps through the tabs 0→1→2 and recalculates at each step. Drawing starts only
         ' when it is pressed on the last tab.

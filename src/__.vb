@@ -487,5 +487,61 @@ Partial Public Class B016天地蓋盒frm
 
     End Sub
 
+    '************************ 摺邊型(漏襯底)
+    ' MFunction 的摺邊版: 內襯片的耳片起點比外框低 hem - PaperSize, 於內襯與漏襯底之間再切一刀,
+    ' 接回漏襯底的邊線 (HeavenEarthHEMBox 的點 4/34/49/80); Kline_X/Kline_Y 1~2 同 MFunction。
+    Public Sub MFunctionHem(ByVal x As Single, ByVal y As Single, ByVal L As Single, ByVal w As Single, ByVal R As Single, ByVal L1 As Single, ByVal RL As Integer)
+        Dim lineX(2) As Single
+        Dim lineY(2) As Single
+        Dim d As Single = hem - PaperSize * 2
+
+        MFunction(x, y, L, w, R, L1, RL)
+        Select Case RL
+            Case 0
+                lineX(1) = x + w : lineY(1) = y - PaperSize : lineY(2) = y + d
+            Case 1
+                lineX(1) = x : lineY(1) = y + d : lineY(2) = y - PaperSize
+            Case 2
+                lineX(1) = x : lineY(1) = y - d : lineY(2) = y + PaperSize
+            Case Else
+                lineX(1) = x + w : lineY(1) = y + PaperSize : lineY(2) = y - d
+        End Select
+        lineX(2) = lineX(1)
+        LineGO1(lineX, lineY, 1, 2, 0)
+    End Sub
+
+    ' UpCaas 的摺邊版: 外框 H - PaperSize, 漏襯底 hem (兩端斜角內縮 hem), 內襯 H - PaperSize * 3
+    ' (前段兩側內縮 hem, 末段 B_Size 全寬), 插舌 B_Size; RL 0 向上, 其他向下。
+    ' Kline_X/Kline_Y: 1~2 底摺線, 3~4 外框與漏襯底, 5~6 漏襯底與內襯。
+    Public Sub UpcaasHEM(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal H As Single, ByVal B_Size As Single, ByVal hem As Single, ByVal RL As Integer)
+        Dim lineX(14) As Single
+        Dim lineY(14) As Single
+        Dim H1, H2, s As Single
+        Dim i As Integer
+
+        H1 = H - PaperSize
+        H2 = H1 - PaperSize * 2
+        s = 1
+        If RL <> 0 Then s = -1
+
+        lineX(1) = x : lineY(1) = y
+        lineX(2) = x : lineY(2) = y + H1 * s
+        lineX(3) = x + hem : lineY(3) = lineY(2) + hem * s
+        lineX(4) = lineX(3) : lineY(4) = lineY(3) + (H2 - B_Size) * s
+        lineX(5) = x : lineY(5) = lineY(4)
+        lineX(6) = x : lineY(6) = lineY(3) + H2 * s
+        lineX(7) = x : lineY(7) = lineY(6) + B_Size * s
+        ' 8~14 與 7~1 左右對稱
+        For i = 8 To 14
+            lineX(i) = x * 2 + w - lineX(15 - i) : lineY(i) = lineY(15 - i)
+        Next
+        LineGO1(lineX, lineY, 1, 14, 0)
+
+        For i = 1 To 3
+            Kline_X(i * 2 - 1) = lineX(i) : Kline_Y(i * 2 - 1) = lineY(i)
+            Kline_X(i * 2) = lineX(15 - i) : Kline_Y(i * 2) = lineY(15 - i)
+        Next
+    End Sub
+
 End Class
 End Namespace
