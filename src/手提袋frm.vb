@@ -32,6 +32,7 @@ Public Class 手提袋frm
         GroupBoxStyle.Visible = False
         GroupBoxTon1.Visible = False
         GroupBoxEarStyle.Visible = False
+        GroupBox7.Visible = False   '紙厚不用
         If SoftFunction = 0 Then '體驗版到期
             MsgBox("體驗版到期")
             End
