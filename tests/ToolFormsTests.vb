@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' 工具: 單位換算, 開數模數計算, 印刷機台設定, 經由表單本身; 資料庫用 DrawMaker.db 的暫存複本
@@ -17,25 +16,6 @@ Public Class ToolFormsTests
         AppDomain.CurrentDomain.SetData("DataDirectory", Nothing)
         Directory.Delete(資料夾, True)
     End Sub
-
-    Shared Function C(ByVal f As Form, ByVal n As String) As Object
-        Return f.Controls.Find(n, True)(0)
-    End Function
-
-    ' MsgBox 是模式對話框: 計時器讀出它的文字 (Mono 的 MessageBoxForm.msgbox_text) 再關掉它
-    Shared Function 訊息(ByVal 動作 As Action) As String
-        Dim s As String = Nothing
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each w As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If w.Modal Then s = w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w) : w.Close()
-                               Next
-                           End Sub
-        t.Start()
-        動作()
-        t.Dispose()
-        Return s
-    End Function
 
     <Fact>
     Public Sub 單位換算()

@@ -1,0 +1,50 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' 測試共用. 測試指令把 HOME 指向新的暫存資料夾 (Mono 的登錄檔在 ~/.mono/registry), 所以每次測試都像新使用者:
+' 先在暫存工作資料夾過試用檢查 (體驗版), 再像開始畫面一樣開啟表單.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module 測試環境
+    Public 輸出資料夾 As String
+
+    Public Sub 開始()
+        If 輸出資料夾 IsNot Nothing Then Return
+        輸出資料夾 = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(輸出資料夾)
+        Environment.CurrentDirectory = 輸出資料夾
+        Environment.SetEnvironmentVariable("CORELDRAW_STANDIN_OUT", 輸出資料夾)
+        CheckSernumber()
+        CorelVer = "CorelDraw.Application.13"
+    End Sub
+
+    ' 開始畫面先設 SoftTitle 為項目文字, 再 Show 表單
+    Public Function 開啟(Of T As {Form, New})(ByVal 項目 As String) As T
+        開始()
+        SoftTitle = 項目
+        Dim f As New T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Public Function C(ByVal f As Form, ByVal n As String) As Object
+        Return f.Controls.Find(n, True)(0)
+    End Function
+
+    ' MsgBox 是模式對話框: 計時器讀出它的文字 (Mono 的 MessageBoxForm.msgbox_text) 再關掉它
+    Public Function 訊息(ByVal 動作 As Action) As String
+        Dim s As String = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each w As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If w.Modal Then s = w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w) : w.Close()
+                               Next
+                           End Sub
+        t.Start()
+        動作()
+        t.Dispose()
+        Return s
+    End Function
+End Module
