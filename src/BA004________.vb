@@ -224,6 +224,7 @@ Public Class BA008_Frm_塑膠提把手提盒
             Else
                 方塊(TaiBig_y1, TaiBig_x1, TaiBig_y2, TaiBig_x2, 0)
             End If
+            S1.Name = "Dstr_TaiBig" & i
         Next
         Axa1 = Gy1
         AyA1 = Gx2
@@ -269,7 +270,7 @@ Public Class BA008_Frm_塑膠提把手提盒
         ' The names Dstr_BoxTM_Line and Dstr_Boxk_Line are looked up here, and Dstr_BoxGroup is
         ' looked up by both layout routines. Renaming any of them breaks the grouping or the
         ' copying.
-        Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_Boxk_Line"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"))
+        Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_Boxk_Line"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("InsterHole"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_TaiBig0"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_TaiBig1"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_TaiBig2"))
         S1 = Draw.ActiveSelection.Group
         S1.Name = "Dstr_BoxGroup"
         Draw.ActivePage.Layers(My.Resources.尺寸台紙).Activate()
@@ -422,6 +423,7 @@ Public Class BA008_Frm_塑膠提把手提盒
         px(11) = TaiBig_x2
         Py(11) = TaiBig_y2
         方塊(TaiBig_y1, TaiBig_x1, TaiBig_y2, TaiBig_x2, 0)
+        S1.Name = "Dstr_TaiBig0"
 
     End Sub
     Sub K線()

@@ -7,7 +7,6 @@ Public Class BA009_Frm_斜蓋盒
     Dim TonWd As Single        '上蓋寬
     Dim TonHe As Single        '上蓋高
     Dim A_Size As Single
-    Dim B_Size As Single
     Dim Yb As Single
     Dim InsertSize As Single
     Dim EarSize As Single
