@@ -85,7 +85,7 @@ Public Class BA004_Frm_上掀式襯底盒
     ''' </summary>
     Private Sub BA004_Frm_上掀式襯底盒_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = SoftTitle
-        GroupBox6.Height = 175
+        GroupBox6.Height = Txt_SizeInHeight.Bottom + 12
         GroupBox7.Height = 155
         txt_SizeRL.Text = 240
         txt_SizeDep.Text = 150

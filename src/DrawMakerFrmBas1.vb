@@ -216,7 +216,7 @@ Public Class DrawMakerFrmBas1
             ListBox1.Items.Add(My.Resources.確認印刷機尺寸)
         Else
             ' Appends the marker to whichever item the last Text assignment selected.
-            ListBox1.Text = ListBox1.Text & "(建議)"
+            ListBox1.Items(ListBox1.SelectedIndex) = ListBox1.Text & "(建議)"
         End If
     End Sub
 

@@ -836,7 +836,7 @@ Public Class BA002_Frm_插底糊底盒
         '===========================================================================================
         For KJ = 1 To Val(labModel_W.Text) - 1
             S1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate()
-            S1.Move(PjWid * KJ + Gap_W, Widill * KK)
+            S1.Move((PjWid + Gap_W) * KJ, Widill * KK)
             S1.OrderToFront()
             S1.Name = "Dstr_BoxTM_Line_W" & CInt(KJ)
         Next KJ

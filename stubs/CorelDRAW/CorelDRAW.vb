@@ -1,7 +1,7 @@
 ' Stand-in for CorelDRAW, the drawing host program, which cannot run here. CreateObject finds these
 ' classes by their ProgId beside App.exe. All Application objects share one state, as they would
 ' reach one running CorelDRAW. Coordinates are in document units (cm), y upwards. Each
-' ActiveWindow.ActiveView.ToFitPage writes the active document as <Document.Name>.svg ("Graphic1.svg",
+' ActiveWindow.ActiveView.ToFitPage (or FullScreen = True) writes the active document as <Document.Name>.svg ("Graphic1.svg",
 ' "Graphic2.svg", … in the order the documents were created) into the folder named by the environment
 ' variable CORELDRAW_STANDIN_OUT, or else the working folder. The classes sit in CorelDRAW.StandIn, so
 ' that App's import of CorelDRAW (for the two enums) hides no Application or Color of the framework.
@@ -60,7 +60,18 @@ Namespace StandIn
 
     ''' <summary>AppWindow, ActiveWindow and its ActiveView in one.</summary>
     Public Class Window
-        Public WindowState As Object, FullScreen As Boolean
+        Public WindowState As Object
+        Private F As Boolean
+        ''' <summary>Full screen shows the drawing too: it is written as by ToFitPage.</summary>
+        Property FullScreen As Boolean
+            Get
+                Return F
+            End Get
+            Set(v As Boolean)
+                F = v
+                If v Then ToFitPage()
+            End Set
+        End Property
         Function ActiveView() As Window
             Return Me
         End Function
