@@ -869,12 +869,6 @@ Public Class BA003_Frm_上掀式展示盒
             End If
         End With
 
-        Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_Boxk_Line"), _
-        Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"), _
-        Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"), _
-        Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("InsertBox1"), _
-        Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("InsertBox2"))
-
         ' 設定圖形群組
         s2 = Draw.ActiveSelection.Group
         ' 拼版 and 拼版轉向 find the model by this name.

@@ -101,6 +101,17 @@ Public Class BoxFormsATests
         End Using
     End Sub
 
+    ' 加舌扣時舌扣孔 (InsertBox3) 在一模的群組內, 每一模都有
+    <Fact>
+    Sub 上掀式展示盒舌扣孔()
+        Using f = 開啟(Of BA003_Frm_上掀式展示盒)("上掀式展示盒標準型")
+            C(f, "TongBuckChkBox").Checked = True
+            Dim L = 繪製(f, "200", "150", "40")
+            Assert.Equal(Val(C(f, "labModel_W").Text) * Val(C(f, "labModel_H").Text), L.Shapes.Count - 1)
+            Assert.NotNull(L.Shapes("Dstr_BoxGroup").Shapes("InsertBox3"))
+        End Using
+    End Sub
+
     ' 同上, 長再加襯底: 內高 30 與內襯 (深度 − 3 層紙厚 − (高度 − 內高)) = 3 + 13.7
     <Theory, InlineData("上掀式襯底盒標準型", 36.9), InlineData("上掀式襯底盒內插型", 36.9), InlineData("上掀式襯底盒平面型", 36.5)>
     Sub 上掀式襯底盒(項目 As String, 寬 As Double)
