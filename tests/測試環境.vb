@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ' 測試共用. 測試指令把 HOME 指向新的暫存資料夾 (Mono 的登錄檔在 ~/.mono/registry), 所以每次測試都像新使用者:
-' 先在暫存工作資料夾過試用檢查 (體驗版), 再像開始畫面一樣開啟表單.
+' 程式像平常一樣由開始畫面起動 (它的 Load 讀設定並跑試用檢查, 體驗版), 工作資料夾是暫存的; 再像開始畫面一樣開啟表單.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module 測試環境
@@ -15,8 +15,7 @@ Public Module 測試環境
         Directory.CreateDirectory(輸出資料夾)
         Environment.CurrentDirectory = 輸出資料夾
         Environment.SetEnvironmentVariable("CORELDRAW_STANDIN_OUT", 輸出資料夾)
-        CheckSernumber()
-        CorelVer = "CorelDraw.Application.13"
+        Main()
     End Sub
 
     ' 開始畫面先設 SoftTitle 為項目文字, 再 Show 表單
