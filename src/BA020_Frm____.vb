@@ -130,16 +130,16 @@ Public Class BA020_Frm_六面盒
         AX(36) = AX(0) : AY(36) = AY(0)
 
         LineGO1(AX, AY, 4, 5, 0)
-        LeftRadianNew(AX(5), AY(5), R, R, 3, 0)
+        LeftRadianNew(AX(5), AY(5), R, 0, 3, 0)
 
         LineGO1(AX, AY, 6, 7, 0)
-        LeftRadianNew(AX(7), AY(7), R, R, 0, 0)
+        LeftRadianNew(AX(7), AY(7), R, 0, 0, 0)
         LineGO1(AX, AY, 8, 9, 0)
         零件.三角形(AX(9), AY(9), SH, 0)   '下面部份終
         LineGO1(AX, AY, 11, 24, 0)
         零件.三角形(AX(24), AY(24), SH, 0)
         LineGO1(AX, AY, 26, 27, 0)
-        LeftRadianNew(AX(27), AY(27), R, R, 1, 0)
+        LeftRadianNew(AX(27), AY(27), R, 0, 1, 0)
         LineGO1(AX, AY, 28, 29, 0)
         零件.標準圓弧(AX(29), AY(29), R, 2)
         LineGO1(AX, AY, 30, 31, 0)

@@ -307,9 +307,9 @@ Public Class BA021_Frm_心型鎖盒
         Call LineGO1(AX, AY, 0, 1, 0)
 
         crv.CreateSubPath(AX(1), AY(1)).AppendCurveSegment2(AX(2), AY(2), AX(1) + H4, AY(1) + H4, AX(2), AY(2) - H4)
-        Call LeftRadianNew(AX(2), AY(2), H2 / 2, H2 / 2, 0, 0)
-        Call LeftRadianNew(AX(2) + H2 / 2, AY(2) + H2 / 2, H2 / 2, H2 / 2, 1, 0)
-        Call LeftRadianNew(AX(3), AY(3), H2 / 2, H2 / 2, 1, 0)
+        Call LeftRadianNew(AX(2), AY(2), H2 / 2, 0, 0, 0)
+        Call LeftRadianNew(AX(2) + H2 / 2, AY(2) + H2 / 2, H2 / 2, 0, 1, 0)
+        Call LeftRadianNew(AX(3), AY(3), H2 / 2, 0, 1, 0)
         Call LeftRadianNew(AX(4), AY(4), H2 / 2, 0, 2, 1)
 
         Call LineGO1(AX, AY, 5, 6, 0)
@@ -328,10 +328,9 @@ Public Class BA021_Frm_心型鎖盒
             End If
 
             If i > 1 Then
-                If i Mod 3 = 0 Then
-                    ModY = ModY + singModel_Hd + Gap_H - ((InsertSize + SH) - earsize)
+                If i Mod 2 = 1 Then
                     If Me.RadioButton8.Checked = True Then
-                        GoTo inSVsto
+                        ModY = ModY + singModel_Hd + Gap_H - ((InsertSize + SH) - earsize)
                     Else
                         ModY = ModY + singModel_Hd + Gap_H - (TomSize - jl21)
                     End If
@@ -584,7 +583,7 @@ inSVsto:
         '    '------------------------------------------------------------------------------
         If Me.RadioButton8.Checked = True Then
             If TurnTo_Flage = True Then
-                MoveY = SL + (SH * (2 / 3)) + H1 + Paper_Gap + (InsertSize - H7)
+                MoveY = InsertSize + SH + SL + (SH / 2) + Paper_Gap
             Else
                 MoveY = InsertSize + SH + SL + (SH / 2) + Paper_Gap
             End If

@@ -673,6 +673,7 @@ abc:
       CY(23) = Ay(30)
       CX(24) = Ax(31)
       CY(24) = Ay(31)
+      LineGO1(CX, CY, 23, 24, 1)
     End If
     LineGO1(KLineX, KLineY, 1, 2, 1)
     LineGO1(KLineX, KLineY, 3, 4, 1)
