@@ -196,7 +196,7 @@ Module mod_Module1
         PX(0) = a : PY(0) = y
         PX(1) = a + Thick : PY(1) = y - h
         PX(2) = a + L / 3 : PY(2) = y - h
-        PX(3) = PX(2) + h / 4 : PY(3) = y - h * 1.5
+        PX(3) = PX(2) + h / 4 : PY(3) = y - h * 4 / 3
         PX(4) = a + L * 2 / 3 - h / 4 : PY(4) = PY(3)
         PX(5) = a + L * 2 / 3 : PY(5) = y - h
         PX(6) = a + L - Thick : PY(6) = y - h

@@ -49,12 +49,12 @@ Public Class BoxFormsBTests
         End Using
     End Sub
 
-    ' 寬 = 2(長+寬) + 糊邊 1.5; 高 = 插底 3/4 寬 + 高 + 上蓋 寬 + 1.8
+    ' 寬 = 2(長+寬) + 糊邊 1.5; 高 = 插底 2/3 寬 + 高 + 上蓋 寬 + 1.8
     <Fact>
     Public Sub 手提盒一體成型插底型()
         Using f = 開啟(Of BA006_Frm_一體成型手提盒型一)("手提盒一體成型插底型")
             Assert.Null(繪製(f, "250", "80", "180"))
-            外框(2 * (25 + 8) + 1.5, 6 + 18 + 8 + 1.8)
+            外框(2 * (25 + 8) + 1.5, 8 * 2 / 3 + 18 + 8 + 1.8)
         End Using
     End Sub
 
@@ -83,12 +83,12 @@ Public Class BoxFormsBTests
         End Using
     End Sub
 
-    ' 兩模 (第二列轉 180 度): 每一模都要有提把孔、兩個鉚釘孔和提把舌的插孔. 高 = 插底 3/4 寬 + 高 + 上蓋 寬 + 提把 2 - 紙厚 0.2
+    ' 兩模 (第二列轉 180 度): 每一模都要有提把孔、兩個鉚釘孔和提把舌的插孔. 高 = 插底 2/3 寬 + 高 + 上蓋 寬 + 提把 2 - 紙厚 0.2
     <Fact>
     Public Sub 手提盒塑膠提把插底型每模有孔()
         Using f = 開啟(Of BA008_Frm_塑膠提把手提盒)("手提盒塑膠提把插底型")
             Assert.Null(繪製(f, "250", "80", "180", 1))
-            外框(2 * (25 + 8) + 1.5, 6 + 18 + 8 + 1.8)
+            外框(2 * (25 + 8) + 1.5, 8 * 2 / 3 + 18 + 8 + 1.8)
             Dim s = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes, n = 0
             For i = 1 To s.Count
                 If s(i).Name Like "Dstr_BoxGroup*" Then n += 1 : Assert.Equal(6, s(i).Count)

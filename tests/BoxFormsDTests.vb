@@ -123,7 +123,7 @@ Public Class BoxFormsDTests
             Dim ly = 畫(f, Nothing, "txt_SizeRL", "110", "txt_SizeDep", "50", "txt_SizeHieght", "150")
             '刀線: 2(寬+深)+糊邊 乘 2 深 + 1 + 高 + 插底
             Dim t = 邊(ly, "Dstr_BoxTM_Line")
-            近(t(0), 32 + 1.5) : 近(t(1), 10 + 1 + 15 + 3.75)
+            近(t(0), 32 + 1.5) : 近(t(1), 10 + 1 + 15 + 5 * 2 / 3)
             Assert.Equal(Val(C(f, "labModel_W").Text) * Val(C(f, "labModel_H").Text), 份數(ly))
             '底摺線跨過四面 (同一直線上的壓線共 2(寬+深) 少兩個 B_Size)
             Dim k = ly.Shapes("Dstr_BoxGroup").Shapes()("Dstr_Boxk_Line"), 線 As New Dictionary(Of String, Double)
