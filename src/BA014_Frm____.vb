@@ -241,7 +241,9 @@ Public Class BA014_Frm_吊掛盒
             KLineX(10) = Kline_X(4) : KLineY(10) = Kline_Y(4)  'K線
         ElseIf RadioButton8.Checked = True Then
             If TongBuckChkBox.Checked = True Then
-                Call TonugLine(Ax(31), Ay(31), SW, TonHe, TonWd, 1, "down")
+                Call TonugLine1(Ax(31), Ay(31), SW, TonHe, TonWd, 1, "down")
+                KLineX(11) = Kline_X(1) : KLineY(11) = Kline_Y(1) : KLineX(12) = Kline_X(2) : KLineY(12) = Kline_Y(2) '舌扣K線
+                KLineX(13) = Kline_X(3) : KLineY(13) = Kline_Y(3) : KLineX(14) = Kline_X(4) : KLineY(14) = Kline_Y(4)
             Else
                 LineGO1(Ax, Ay, 30, 31, 0)
             End If
@@ -509,7 +511,7 @@ Public Class BA014_Frm_吊掛盒
     End Function
     ''' <summary>
     ''' Reads the Ax/Ay points computed in 吊掛盒, so it must run after them. KLineX 7–10 are only
-    ''' drawn for the style that filled them: 7–10 for the glue bottom and 7–8 for the double lid.
+    ''' drawn for the style that filled them: 7–10 for the glue bottom, 7–8 for the double lid and 11–14 for its tongue.
     ''' </summary>
     Public Sub 畫k線()
         CX(1) = Ax(2) : CY(1) = Ay(2) ' 譁線
@@ -568,6 +570,7 @@ Public Class BA014_Frm_吊掛盒
             LineGO1(KLineX, KLineY, 9, 10, 1)
         ElseIf RadioButton8.Checked = True Then
             LineGO1(KLineX, KLineY, 7, 8, 1)
+            If TongBuckChkBox.Checked = True Then LineGO1(KLineX, KLineY, 11, 12, 1) : LineGO1(KLineX, KLineY, 13, 14, 1)
         End If
         CX(13) = Ax(7) : CY(13) = Ay(7)
         CX(14) = Ax(33) : CY(14) = Ay(33)

@@ -1038,12 +1038,19 @@ Public Class BA012_Frm_立體摺邊盒
             A_SIZE = Val(TxtUserDefPaperDep.Text) / 10
             B_size = A_SIZE
         End If
-        ' Every input is in mm and is divided by 10 to get cm.
+        ' Every input but the grip (in the press unit) is in mm and is divided by 10 to get cm.
         SsH = Val(txt_SizeHieght.Text) / 10
         SW = Val(txt_SizeDep.Text) / 10
         SL = Val(txt_SizeRL.Text) / 10
         Paper_Gap = txtPaper_Gap.Text / 10
-        Grip_Size = Val(txtGrip_Size.Text) / 10
+        Select Case bLabPrintUnit
+            Case My.Resources.公分
+                Grip_Size = Val(txtGrip_Size.Text)
+            Case My.Resources.吋
+                Grip_Size = 英吋轉公分(Val(txtGrip_Size.Text), 3)
+            Case My.Resources.寸
+                Grip_Size = 台寸轉公分(Val(txtGrip_Size.Text), 3)
+        End Select
         Gap_W = Val(txtGap_W.Text) / 10 : Gap_H = Val(txtGap_H.Text) / 10
         AppraiseNumber = Val(txtAppraiseNumber.Text)
         Model_W = Model_W1 : Model_H = Model_H1

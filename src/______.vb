@@ -348,12 +348,14 @@ Public Class BA015_Frm_上掀式黏貼盒1
                     If i Mod 2 = 0 Then
                         SW -= Prof_Dh - Prof_Gh
                     End If
+                    If i <> 1 Then
                     s2 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     s2.Name = "Dstr_BoxGroup" & modl
                     If i Mod 2 = 0 Then
                         s2.Rotate(180)
                     End If
                     s2.Move(SH, SW)
+                    End If
 
 
                 Else
