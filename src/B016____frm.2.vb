@@ -156,6 +156,7 @@ Partial Public Class B016天地蓋盒frm
         LineGO1(CX, CY, 39, 40, 1)
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
+        SetOutLineColor(1, sX)
         sX.Name = "Dstr_Boxk_Line"
     End Sub
     '===============================================

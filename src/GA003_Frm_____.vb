@@ -65,7 +65,7 @@ Public Class GA003_Frm_隔板襯底
             SL1 = Val(TextBoxSL.Text) / 10
             SL = Val(txt_SizeDep.Text) / 10 '深度
             If SL - SL1 < 1 Then : MsgBox(My.Resources.裡面的深度) : Return : End If
-            If ((Val(txt_SizeDep.Text) - Val(TextBoxSL.Text)) / 10 < 1) Then : MsgBox(My.Resources.裡面的寬度) : Return : End If
+            If ((Val(txt_SizeRL.Text) - Val(TextBoxSW.Text)) / 10 < 1) Then : MsgBox(My.Resources.裡面的寬度) : Return : End If
             If OpenCorelDraw() = False Then Exit Sub
 
             Dim TotalX As Single = 0

@@ -262,8 +262,9 @@ Namespace StandIn
             Delete()
             Return ly.Add(g)
         End Function
+        ''' <summary>The combined curve keeps the first shape's name, outline and fill.</summary>
         Function Combine() As Shape
-            Dim c As New Shape With {.Outline = L(0).Outline, .Fill = L(0).Fill}, ly = L(0).Layer
+            Dim c As New Shape With {.Name = L(0).Name, .Outline = L(0).Outline, .Fill = L(0).Fill}, ly = L(0).Layer
             c.Curve.SubPaths.L.AddRange(Paths)
             Delete()
             Return ly.Add(c)
