@@ -28,6 +28,13 @@ Public Module 測試環境
         Return f
     End Function
 
+    ' 盒型精靈: 下一步, 下一步 (分析), 繪製稿件
+    Public Sub 繪製(ByVal f As Form)
+        For i = 1 To 3
+            C(f, "ButtonNext").PerformClick()
+        Next
+    End Sub
+
     Public Function C(ByVal f As Form, ByVal n As String) As Object
         Return f.Controls.Find(n, True)(0)
     End Function
