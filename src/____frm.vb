@@ -6,6 +6,10 @@ Public Class 系統設定frm
         Me.Close()
     End Sub
 
+    Private Sub 系統設定frm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        StarUp_frm.Show()
+    End Sub
+
     Private Sub 系統設定frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Reuses the start window's title image.
         TitlePictureBox.Image = StarUp_frm.TitlePicture.Image

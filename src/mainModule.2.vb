@@ -51,7 +51,7 @@ Partial Module mainModule
             ShapeDimPunkt2 = Draw.CreateSnapPoint(xp2, yP2)
             Select Case RL
                 Case 0
-                    lineheightloc = lineheight
+                    lineheightloc = x - lineheight
                 Case Else
                     lineheightloc = lineheight
             End Select
