@@ -1,14 +1,9 @@
 ' 其他 → 光碟圓標、光碟上下標, 資訊 → 系統選項設定: 由表單畫入 CorelDRAW 替身, 讀回圖層與圖形檢查.
 Imports System.IO
 
-<Collection("CorelDRAW")>
 Public Class CdAndSettingsTests
-    Private ReadOnly 輸出 As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
     Public Sub New()
-        Directory.CreateDirectory(輸出)
-        Environment.SetEnvironmentVariable("CORELDRAW_STANDIN_OUT", 輸出)
-        CorelVer = "CorelDraw.Application.12"
+        開始()
         KnifeC = 100 : KnifeM = 0 : KnifeY = 100 : KnifeK = 0 : KnifeWidth = 0.2
     End Sub
 
@@ -23,14 +18,13 @@ Public Class CdAndSettingsTests
 
     '光碟上下標: 上標寬 130, 高 120, 底卡 138 + 2 × 6.5, 高 118 (mm); 勾選 雙頁 (CheckBox5), 下標 (CheckBox7)
     Private Function 上下標(雙頁 As Boolean, 下標 As Boolean) As Object
-        Dim f As New CDfrm1
-        f.Show()
+        Dim f = 開啟(Of CDfrm1)(My.Resources.光碟上下標)
         f.TextBox1.Text = "130" : f.TextBox2.Text = "120" : f.TextBox4.Text = "138" : f.TextBox5.Text = "118" : f.TextBox6.Text = "6.5"
         f.CheckBox6.Checked = True : f.CheckBox5.Checked = 雙頁 : f.CheckBox7.Checked = 下標
         f.CheckBox3.Checked = True : f.CheckBox4.Checked = True : f.CheckBox2.Checked = True
         f.Button1.PerformClick()
         f.Dispose()
-        Assert.True(File.Exists(Path.Combine(輸出, Draw.ActiveDocument.Name & ".svg")))
+        Assert.True(File.Exists(Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg")))
         Return 圖層(My.Resources.尺寸台紙)
     End Function
 
@@ -78,8 +72,7 @@ Public Class CdAndSettingsTests
 
     <Fact>
     Public Sub 光碟圓標畫出填色環與參考圓()
-        Dim f As New 光碟圓標frm
-        f.Show()
+        Dim f = 開啟(Of 光碟圓標frm)(My.Resources.光碟圓標)
         f.TextBox1.Text = "118" : f.TextBox2.Text = "36" : f.TextBox3.Text = "22" : f.CheckBox2.Checked = True
         f.Button1.PerformClick()
         f.Dispose()
@@ -92,13 +85,12 @@ Public Class CdAndSettingsTests
         Assert.Equal({1.5, 1.5, 13.3, 13.3}, 框(r).Select(Function(v) Math.Round(v, 2)))
         Assert.Equal(10, r.Fill.UniformColor.CMYKCyan)
         Assert.Equal(14, 環.Count - 1)
-        Assert.True(File.Exists(Path.Combine(輸出, Draw.ActiveDocument.Name & ".svg")))
+        Assert.True(File.Exists(Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg")))
     End Sub
 
     <Fact>
     Public Sub 系統選項設定儲存後下一張稿用新顏色()
-        Dim f As New 系統設定frm
-        f.Show()
+        Dim f = 開啟(Of 系統設定frm)(My.Resources.系統選項設定)
         Assert.Equal("100", f.Knife_Cbox.Text)
         f.Knife_Cbox.Text = "0" : f.Knife_Mbox.Text = "100" : f.Knife_Ybox.Text = "0" : f.Knife_LineWidth.Text = "0.5"
         f.KLine_Cbox.Text = "100" : f.KLine_Kbox.Text = "0" : f.Line_LineWidth.Text = "0.4"
