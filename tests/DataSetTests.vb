@@ -1,25 +1,11 @@
 ' DrawMakerDataSet 與其 TableAdapter：以建置產生的 DrawMaker.db 的暫存複本測試。
-' 連線字串的 |DataDirectory| 取自 AppDomain 的 "DataDirectory" (未設定時為程式所在資料夾)，測試時指向暫存資料夾。
 Imports System.IO
 Imports DrawMarker.DrawMakerDataSetTableAdapters
 Imports Xunit
 
 Namespace DrawMarker.Tests
     Public Class DataSetTests
-        Implements IDisposable
-
-        Private ReadOnly 資料夾 As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-        Public Sub New()
-            Directory.CreateDirectory(資料夾)
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DrawMaker.db"), Path.Combine(資料夾, "DrawMaker.db"))
-            AppDomain.CurrentDomain.SetData("DataDirectory", 資料夾)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            AppDomain.CurrentDomain.SetData("DataDirectory", Nothing)
-            Directory.Delete(資料夾, True)
-        End Sub
+        Inherits 資料庫複本
 
         <Fact>
         Public Sub 填入印刷機與印工()

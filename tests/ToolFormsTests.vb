@@ -3,24 +3,11 @@ Imports System.Windows.Forms
 
 ' 工具: 單位換算, 開數模數計算, 印刷機台設定, 經由表單本身; 資料庫用 DrawMaker.db 的暫存複本
 Public Class ToolFormsTests
-    Implements IDisposable
-    ReadOnly 資料夾 As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-
-    Public Sub New()
-        Directory.CreateDirectory(資料夾)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DrawMaker.db"), Path.Combine(資料夾, "DrawMaker.db"))
-        AppDomain.CurrentDomain.SetData("DataDirectory", 資料夾)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        AppDomain.CurrentDomain.SetData("DataDirectory", Nothing)
-        Directory.Delete(資料夾, True)
-    End Sub
+    Inherits 資料庫複本
 
     <Fact>
     Public Sub 單位換算()
-        Using f As New 單位換算frm
-            f.Show()
+        Using f = 開啟(Of 單位換算frm)(My.Resources.單位換算)
             C(f, "txtValue").Text = "10"
             C(f, "comFromUnit").Text = "寸"
             C(f, "comToUnit").Text = "公分"
@@ -35,8 +22,7 @@ Public Class ToolFormsTests
 
     <Fact>
     Public Sub 開數模數計算()
-        Using f As New 開數模數換算機FRM
-            f.Show()
+        Using f = 開啟(Of 開數模數換算機FRM)(My.Resources.開數模數計算)
             ' 四開機: 52 x 37 公分, 咬口 1: 100 x 120 mm 橫 5 直 (37 - 1) / 12 = 3
             C(f, "combPrintName").Text = "四開機"
             C(f, "txt_SizeW").Text = "100"
@@ -56,27 +42,23 @@ Public Class ToolFormsTests
 
     <Fact>
     Public Sub 印刷機台設定儲存後盒型表單讀到()
-        Using f As New S001_Frm印刷機台設定
-            f.Show()
+        Using f = 開啟(Of S001_Frm印刷機台設定)("印刷機台設定")
             C(f, "Button4").PerformClick()
             Dim r = C(f, "DataGridView1").DataSource.Current
             r("機器名稱") = "測試機" : r("單位") = "公分"
             For Each n In {"最大寬", "最大長", "最小寬", "最小長", "咬口尺寸"} : r(n) = 10 : Next
             Assert.Null(訊息(Sub() C(f, "Button1").PerformClick()))
         End Using
-        Using b As New 開數模數換算機FRM
-            b.Show()
+        Using b = 開啟(Of 開數模數換算機FRM)(My.Resources.開數模數計算)
             Assert.True(C(b, "combPrintName").FindStringExact("測試機") >= 0)
         End Using
-        Using f As New S001_Frm印刷機台設定
-            f.Show()
+        Using f = 開啟(Of S001_Frm印刷機台設定)("印刷機台設定")
             Dim g As DataGridView = C(f, "DataGridView1")
             g.DataSource.Position = g.DataSource.Find("機器名稱", "測試機")
             C(f, "Button3").PerformClick()
             Assert.Null(訊息(Sub() C(f, "Button1").PerformClick()))
         End Using
-        Using b As New 開數模數換算機FRM
-            b.Show()
+        Using b = 開啟(Of 開數模數換算機FRM)(My.Resources.開數模數計算)
             Assert.Equal(-1, C(b, "combPrintName").FindStringExact("測試機"))
         End Using
     End Sub

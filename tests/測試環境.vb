@@ -54,3 +54,20 @@ Public Module 測試環境
         Return s
     End Function
 End Module
+
+' 會寫入資料庫的測試用建置產生的 DrawMaker.db 的暫存複本: 連線字串的 |DataDirectory| 取自 AppDomain 的 "DataDirectory"
+Public Class 資料庫複本
+    Implements IDisposable
+    ReadOnly 資料夾 As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(資料夾)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DrawMaker.db"), Path.Combine(資料夾, "DrawMaker.db"))
+        AppDomain.CurrentDomain.SetData("DataDirectory", 資料夾)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        AppDomain.CurrentDomain.SetData("DataDirectory", Nothing)
+        Directory.Delete(資料夾, True)
+    End Sub
+End Class
