@@ -88,16 +88,13 @@ Module mod_Module1
         LeftRadianNew(Rad_X1, Rad_Y1, RadiusLong, ContralSize, RL, Direction)
     End Sub
 
-    '輔助線: HorV 1 = 垂直 (x = Pos), 0 = 水平 (y = Pos); 畫在目前圖層, 細藍線
+    '輔助線: HorV 1 = 垂直 (x = Pos), 0 = 水平 (y = Pos); 在頁面的輔助線圖層 (不列印)
     Public Sub GuideLine(ByVal Pos As Single, ByVal HorV As Integer)
-        Dim g As Object
         If HorV = 1 Then
-            g = Draw.ActiveLayer.CreateLineSegment(Pos, -50, Pos, 50)
+            Draw.ActivePage.GuidesLayer.CreateGuide(Pos, -50, Pos, 50)
         Else
-            g = Draw.ActiveLayer.CreateLineSegment(-50, Pos, 50, Pos)
+            Draw.ActivePage.GuidesLayer.CreateGuide(-50, Pos, 50, Pos)
         End If
-        框線(g, 0.003, 100, 0, 0, 0)
-        g.Name = "GuideLine"
     End Sub
 
     '方框: 兩對角 (X1,Y1) (X2,Y2)

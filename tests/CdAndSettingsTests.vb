@@ -31,13 +31,17 @@ Public Class CdAndSettingsTests
     '每一塊都有包住它的出血框, 出血框不超出頁面 0.2 以外; 每塊的左右邊都有垂直輔助線; 高度標示 (全高) 在 x = 高度x
     Private Sub 檢查上下標(塊 As Object, 頁寬 As Double, 高度x As Double())
         Dim 線 As New List(Of Double), 框們 As New List(Of Double()), 標示x As New List(Of Double)
+        Dim 輔助 = Draw.ActiveDocument.Pages(1).GuidesLayer
+        Assert.False(輔助.Printable)
+        For i = 1 To 輔助.Shapes.Count
+            Dim b = 框(輔助.Shapes(i))
+            If b(0) = b(2) Then 線.Add(Math.Round(b(0), 2))
+        Next
         For Each 名稱 In {My.Resources.製稿圖層, My.Resources.尺寸標示}
             Dim 層 = 圖層(名稱)
             For i = 1 To 層.Count
                 Dim b = 框(層(i))
-                If 層(i).Name = "GuideLine" Then
-                    If b(0) = b(2) Then 線.Add(Math.Round(b(0), 2))
-                ElseIf 名稱 = My.Resources.製稿圖層 Then
+                If 名稱 = My.Resources.製稿圖層 Then
                     Assert.True(b(0) >= -0.21 And b(1) >= -0.21 And b(2) <= 頁寬 + 0.21 And b(3) <= 12.21, String.Join(",", b))
                     框們.Add(b)
                 ElseIf b(0) = b(2) Then
@@ -84,7 +88,8 @@ Public Class CdAndSettingsTests
         Assert.Equal(11.8, r.SizeWidth, 3)
         Assert.Equal({1.5, 1.5, 13.3, 13.3}, 框(r).Select(Function(v) Math.Round(v, 2)))
         Assert.Equal(10, r.Fill.UniformColor.CMYKCyan)
-        Assert.Equal(14, 環.Count - 1)
+        Assert.Equal(1, 環.Count)
+        Assert.Equal(14, Draw.ActiveDocument.Pages(1).GuidesLayer.Shapes.Count)
         Assert.True(File.Exists(Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg")))
     End Sub
 

@@ -119,7 +119,7 @@ Namespace StandIn
         End Sub
         Friend Sub Save()
             Dim all = ShapeRange.Of(ActivePage.Layers.L.Where(Function(l) l.Visible).SelectMany(Function(l) l.Shapes.L.AsEnumerable.Reverse))
-            Dim b = all.Box(), x0 = Math.Min(b(0), 0) - 1, y0 = Math.Min(b(1), 0) - 1, wd = Math.Max(b(2), W) + 1 - x0, ht = Math.Max(b(3), H) + 1 - y0
+            Dim b = ShapeRange.Of(all.L.Where(Function(s) s.Layer.Name <> "Guides")).Box(), x0 = Math.Min(b(0), 0) - 1, y0 = Math.Min(b(1), 0) - 1, wd = Math.Max(b(2), W) + 1 - x0, ht = Math.Max(b(3), H) + 1 - y0
             Dim o As New StringBuilder(Inv($"<svg xmlns='http://www.w3.org/2000/svg' width='{wd}cm' height='{ht}cm' viewBox='{x0} {-y0 - ht} {wd} {ht}'>"))
             o.Append(Inv($"<rect y='{-H}' width='{W}' height='{H}' fill='none' stroke='#ccc' stroke-width='.05'/>"))
             For Each s In all.L
@@ -140,6 +140,14 @@ Namespace StandIn
         Sub SetSize(w#, h#)
             Doc.W = w : Doc.H = h
         End Sub
+        ''' <summary>The layer of the guidelines: not printable, made on first use without becoming active.</summary>
+        Function GuidesLayer() As Layer
+            GuidesLayer = Layers.L.Find(Function(l) l.Name = "Guides")
+            If GuidesLayer Is Nothing Then
+                GuidesLayer = New Layer With {.Name = "Guides", .Page = Me, .Printable = False}
+                Layers.L.Add(GuidesLayer)
+            End If
+        End Function
     End Class
 
     ''' <summary>Layers later in Page.Layers lie above; Shapes(1) is the front-most shape.</summary>
@@ -167,6 +175,11 @@ Namespace StandIn
             Dim s As New Shape
             s.Curve.CreateSubPath(x1, y1).AppendLineSegment(x2, y2)
             Return Add(s)
+        End Function
+        ''' <summary>A guideline through the two points, drawn as that segment in blue.</summary>
+        Function CreateGuide(x1#, y1#, x2#, y2#) As Shape
+            CreateGuide = CreateLineSegment(x1, y1, x2, y2)
+            CreateGuide.Outline.Color = New Color With {.CMYKCyan = 100}
         End Function
         ''' <summary>Corner roundness in percent of half the shorter side.</summary>
         Function CreateRectangle(l#, t#, r#, b#, Optional ul# = 0, Optional ur# = 0, Optional lr# = 0, Optional ll# = 0) As Shape
