@@ -141,8 +141,9 @@ Partial Public Class G002左右支架型二frm
 
             支架型二(MoveX, MoveY + SH)
 
-            固定片(0, (SL - Paper_Depth + (SH - Paper_Depth) + SL) * 2 + SH, "Dstr_Box0002")
-            固定片(-O_Size * 4, (SL - Paper_Depth + (SH - Paper_Depth) + SL) * 2 + SH, "Dstr_Box0003")
+            ' 主片由 y = -(MoveY + SH) 起畫, 固定片接在主片上方 (單模高所留的一條)
+            固定片(0, (SL - Paper_Depth + (SH - Paper_Depth) + SL) * 2 + SH - (MoveY + SH), "Dstr_Box0002")
+            固定片(-O_Size * 4, (SL - Paper_Depth + (SH - Paper_Depth) + SL) * 2 + SH - (MoveY + SH), "Dstr_Box0003")
 
             With Draw.ActivePage.Layers(My.Resources.尺寸台紙)
                 ' The selection needs shapes with these three names on this layer. They are then

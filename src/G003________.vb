@@ -129,7 +129,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
         R3 = H4 / 3
 
 
-        SingModel_Wd = swa + h1 + h1    '單支盒子寬度
+        SingModel_Wd = Math.Max(swa, h3 * 2 + sHa + H2 * 2 - R1 * 2) + h1 + h1    '單支盒子寬度: 固定板與主片較寬者
         singModel_Hd = SW + (sHa + H4 + H4) '單支盒子高度
         UseCommon_distance = 0 '共邊距離
 
@@ -223,7 +223,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
         R3 = H4 / 3
 
 
-        SingModel_Wd = swa + h1 + h1    '單支盒子寬度
+        SingModel_Wd = Math.Max(swa, h3 * 2 + sHa + H2 * 2 - R1 * 2) + h1 + h1    '單支盒子寬度: 固定板與主片較寬者
         singModel_Hd = SW + (sHa + H4 + H4) '單支盒子高度
         UseCommon_distance = 0 '共邊距離
 

@@ -147,15 +147,15 @@ Partial Public Class G003_左右_支架型三frm
         ' AY(5).
         AX(35) = AX(7) : AY(35) = AY(5) - (SW - (H9 + R1 * 2)) / 2 : 小翅膀(AX(35), AY(35), 0)
         AX(36) = AX(10) : AY(36) = AY(35) : 小翅膀(AX(36), AY(36), 1)
-        AX(37) = AX(0) + (h1 - h3) : AY(37) = AY(1) - (SW - (H9 + A_Size * 2)) / 2 - (H9 + A_Size * 2) + R1 : 圓角方框(AX(37), AY(37), H8, H9 + A_Size * 2, 100)
-        AX(38) = AX(13) + h3 : AY(38) = AY(37) : 圓角方框(AX(38), AY(38), H8, H9 + A_Size * 2, 100)
+        AX(37) = AX(0) + (h1 - h3) : AY(37) = AY(1) - (SW - (H9 + A_Size * 2)) / 2 - (H9 + A_Size * 2) + R1 : 圓角方框(AX(37), AY(37), H8, H9 + A_Size * 2, 100).Name = "Dstr_圓角孔1"
+        AX(38) = AX(13) + h3 : AY(38) = AY(37) : 圓角方框(AX(38), AY(38), H8, H9 + A_Size * 2, 100).Name = "Dstr_圓角孔2"
         ' The starting line segment only supplies a shape; its curve is replaced by crv here.
         sX.Curve.CopyAssign(crv) : sX.Fill.ApplyNoFill : sX.Selected = True
 
         SetOutLineColor(0, sX)
         sX.Name = "Dstr_BoxTM_Line"
-        Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"))
-        ' Every shape named Dstr_BoxTM_Line on the layer is merged into one before K_Line runs.
+        Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_圓角孔1"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_圓角孔2"))
+        ' 兩個圓角孔併入刀線 (Dstr_BoxTM_Line), 才隨主片群組複製.
         Draw.ActiveSelection.Combine
         K_Line()
         Draw.ActiveDocument.CreateSelection(Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_BoxTM_Line"), Draw.ActivePage.Layers(My.Resources.尺寸台紙).SelectableShapes("Dstr_Boxk_Line"))

@@ -11,6 +11,12 @@ Public Class CushionAndB016Tests
         Assert.Equal(Math.Max(a, b), Math.Max(s.SizeWidth, s.SizeHeight), 3)
     End Sub
 
+    ' 兩個圖形的外框不相交 (可相接)
+    Shared Sub 分開(ByVal a As Object, ByVal b As Object)
+        Assert.True(a.LeftX + a.SizeWidth <= b.LeftX + 0.001 Or b.LeftX + b.SizeWidth <= a.LeftX + 0.001 Or
+                    a.TopY - a.SizeHeight >= b.TopY - 0.001 Or b.TopY - b.SizeHeight >= a.TopY - 0.001)
+    End Sub
+
     Shared Sub 輸入(ByVal f As Form, ByVal ParamArray 值() As String)
         For i = 0 To 值.Length - 1 Step 2
             C(f, 值(i)).Text = 值(i + 1)
@@ -62,6 +68,10 @@ Public Class CushionAndB016Tests
             f.Button1.PerformClick()
             ' 主片: 寬 = 寬度; 高 = 四片半高 + 四片深度 + 高度 - 四個紙厚 (1mm)
             兩邊(圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_Box0001"), 12, 4 * 2 + 4 * 6 + 4 - 4 * 0.1)
+            ' 一列時兩個固定片放在主片之外 (單模高留給它們的那一條)
+            Assert.Equal("1", f.labModel_H.Text)
+            分開(圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_Box0001"), 圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_Box0002"))
+            分開(圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_Box0001"), 圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_Box0003"))
         End Using
     End Sub
 
@@ -86,6 +96,18 @@ Public Class CushionAndB016Tests
             f.Button1.PerformClick()
             ' 主片: 寬度方向 = 寬度; 另一向 = 兩片深度 + 兩條中折 (2.5 紙厚) + 兩片凹槽深度 + 凹槽高度 - 兩個圓角 (凹槽高 / 20)
             兩邊(圖層().Shapes("Dstr_BoxGroup").Shapes("Dstr_BoardGroup0"), 12, 2 * 5 + 2 * 0.25 + 2 * 3 + 2 - 2 * 0.1)
+            ' 兩個圓角孔在每一模裡 (圖層上只有標題與各模), 各模互不重疊
+            Dim 模 As New List(Of Object)
+            For i = 1 To 圖層().Shapes.Count
+                If CStr(圖層().Shapes(i).Name) Like "Dstr_BoxGroup*" Then 模.Add(圖層().Shapes(i))
+            Next
+            Assert.Equal(Val(f.labModel_W.Text) * Val(f.labModel_H.Text) + 1, 圖層().Shapes.Count)
+            Assert.Equal(圖層().Shapes.Count - 1, 模.Count)
+            For i = 0 To 模.Count - 1
+                For j = i + 1 To 模.Count - 1
+                    分開(模(i), 模(j))
+                Next
+            Next
         End Using
     End Sub
 
