@@ -999,6 +999,7 @@ Public Class BA003_Frm_上掀式展示盒
         Call sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
 
     End Sub
 

@@ -1282,6 +1282,7 @@ Public Class BA004_Frm_上掀式襯底盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
 
 

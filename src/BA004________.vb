@@ -540,6 +540,7 @@ Public Class BA008_Frm_塑膠提把手提盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
     ''' <summary>
     ''' Draws a U of width 10: down 1, a radius-1 arc, 8 straight, a radius-1 arc, and back to the

@@ -749,6 +749,7 @@ Public Class BA007_Frm_一體成型手提盒型二
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line" ''摺線
+        SetOutLineColor(1, sX)
     End Sub
 
     Private Sub BA007_Frm一體成型手提盒型二_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

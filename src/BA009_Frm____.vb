@@ -443,6 +443,7 @@ Public Class BA009_Frm_斜蓋盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
 
     End Sub
     Public Overrides Function 計算A(ByVal Model_W1 As Single, ByVal Model_H1 As Single, _

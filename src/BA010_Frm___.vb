@@ -217,6 +217,7 @@ Public Class BA010_Frm_袖套
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
     Sub 拼版()
 

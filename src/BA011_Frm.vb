@@ -541,6 +541,7 @@ Public Class BA011_Frm_裝瓶盒
         LineGO1(CX, CY, 19, 20, 1)    '--第一側襯
         LineGO1(CX, CY, 21, 22, 1)    '第二側襯
         sX.Curve.CopyAssign(crv) : sX.Fill.ApplyNoFill : sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
 
     End Sub
     ''' <summary>

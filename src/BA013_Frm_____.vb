@@ -495,6 +495,7 @@ Public Class BA013_Frm_開窗蓋盒
 
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
 
     End Sub
 

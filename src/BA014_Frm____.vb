@@ -593,6 +593,7 @@ Public Class BA014_Frm_吊掛盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
     ''' <summary>
     ''' The original group stays at the first row and first column; every other cell is a duplicate.

@@ -715,6 +715,7 @@ abc:
     sX.Curve.CopyAssign(crv)
     sX.Fill.ApplyNoFill()
     sX.Name = "Dstr_Boxk_Line"
+    SetOutLineColor(1, sX)
   End Sub
   Sub 拼版()
     Dim w, modw As Integer

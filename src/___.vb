@@ -1135,6 +1135,7 @@ Public Class BA002_Frm_插底糊底盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
     ''' <summary>
     ''' Counterpart of k線 for 插底糊底盒換邊; the glue-side test is inverted to match that piece.
@@ -1210,6 +1211,7 @@ Public Class BA002_Frm_插底糊底盒
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
     End Sub
 #End Region
 

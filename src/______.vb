@@ -593,6 +593,7 @@ Public Class BA015_Frm_上掀式黏貼盒1
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
         sX.Name = "Dstr_Boxk_Line"
+        SetOutLineColor(1, sX)
 
     End Sub
 

@@ -111,4 +111,16 @@ Public Class CdAndSettingsTests
         Assert.Equal(100, 塊(1).Outline.Color.CMYKCyan)
         Assert.Equal(0.04, 塊(1).Outline.Width, 4)
     End Sub
+
+    ' 系統設定的壓線顏色與線寬也用在盒型的壓線 (袖套)
+    <Fact>
+    Public Sub 盒型壓線用設定的壓線顏色()
+        KlineC = 0 : KlineM = 100 : KlineY = 0 : KlineK = 0 : KlineWidth = 0.4
+        Using f = 開啟(Of BA010_Frm_袖套)(My.Resources.袖套)
+            繪製(f)
+        End Using
+        Dim k = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Shapes("Dstr_Boxk_Line").Outline
+        Assert.Equal({0, 100, 0, 0}, {k.Color.CMYKCyan, k.Color.CMYKMagenta, k.Color.CMYKYellow, k.Color.CMYKBlack})
+        Assert.Equal(0.04, k.Width, 4)
+    End Sub
 End Class
