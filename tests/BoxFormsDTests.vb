@@ -23,13 +23,13 @@ Public Class BoxFormsDTests
         Return {Math.Max(s.SizeWidth, s.SizeHeight), Math.Min(s.SizeWidth, s.SizeHeight)}
     End Function
 
-    ' 拼版的份數; 紙上 時並檢查每份都在紙上 (左下角為 0,0)
-    Shared Function 份數(ly As Object, Optional 紙上 As Boolean = True) As Integer
+    ' 拼版的份數, 並檢查每份都在紙上 (左下角為 0,0)
+    Shared Function 份數(ly As Object) As Integer
         For i = 1 To ly.Shapes.Count
             Dim s = ly.Shapes(i)
             If s.Name Like "Dstr_BoxGroup*" Then
                 份數 += 1
-                Assert.True(Not 紙上 OrElse s.LeftX > -0.01 AndAlso s.TopY - s.SizeHeight > -0.01, s.Name & " 在紙外")
+                Assert.True(s.LeftX > -0.01 AndAlso s.TopY - s.SizeHeight > -0.01, s.Name & " 在紙外")
             End If
         Next
     End Function
@@ -102,7 +102,7 @@ Public Class BoxFormsDTests
     Public Sub 心形鎖盒插底型多列()
         Using f = 開啟(Of BA021_Frm_心型鎖盒)("心形鎖盒插底型")
             Dim ly = 畫(f, "3x4", "txt_SizeRL", "50", "txt_SizeDep", "30")
-            Assert.Equal(12, 份數(ly, False))
+            Assert.Equal(12, 份數(ly))
             Dim y As New List(Of Double)
             For i = 1 To ly.Shapes.Count
                 If ly.Shapes(i).Name Like "Dstr_BoxGroup*" Then y.Add(Math.Round(ly.Shapes(i).TopY, 3))
