@@ -217,7 +217,6 @@ Partial Public Class B016天地蓋盒frm
             SW = Val(TextBox5.Text) / 10
             SH = Val(TextBox6.Text) / 10
         End If
-        SH1 = SH - PaperSize * 2
 
         Model_H = Val(labModel_H.Text)   '排列 Hd
         Model_W = Val(labModel_W.Text)   '排列 Wd
@@ -246,6 +245,7 @@ Partial Public Class B016天地蓋盒frm
         ElseIf RadioButton4.Checked = True Then
             PaperSize = Val(TextBox8.Text) / 10 : PaperSizeA = PaperSize
         End If
+        SH1 = SH - PaperSize * 2
 
         If CheckBox6.Checked = True And Val(TextBox7.Text) > 5 Then
             IstCarSize = PaperSize * 2.5
