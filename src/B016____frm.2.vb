@@ -323,7 +323,7 @@ Partial Public Class B016天地蓋盒frm
                     Else
                         s1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                         s1.Name = "Dstr_BoxGroup" & H_i
-                        Step_H = Step_H + singModel_Hd + Gap_H
+                        Step_H = Step_H + singModel_Hd + Gap_W
                         s1.Move(Step_H, Step_W)   '移動到特定位置
                     End If
                 Else
