@@ -275,7 +275,7 @@ Public Class BA001_Frm_雙蓋盒
             CoveMoveSize = 0
         End If
         If TongBuckChkBox.Checked = True Then
-            TonMoveSize = TxtTonWd.Text / 10
+            TonMoveSize = Val(TxtTonWd.Text) / 10
         Else
             TonMoveSize = 0
         End If
@@ -322,7 +322,7 @@ Public Class BA001_Frm_雙蓋盒
         Wid_Size = (singModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + UseCommon_distanceX
         ' Each row after the first nests into the one before by UseCommon_distance, so that
         ' overlap is taken off once per extra row.
-        Heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
+        Heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
 
         ' A layout taller than it is wide is turned so the long side becomes the sheet width.
         ' TurnTo_Flage then makes 開始繪製 tile with 拼版轉向, which turns each copy by 90° to match.
