@@ -286,6 +286,7 @@ Public Class BA004_Frm_上掀式襯底盒
 
         UseCommon_distance = 0
         SmallEarLeng = SH2 + SH2 / 2
+        If SW < (SmallEarLeng * 2) Then SmallEarLeng = (SW / 2) - 0.5
         ' One side band is SH + (SH - 0.25) + SideSize + 2 Ply, and there is a band on each side
         ' of SL. With SL 24, SH 4.5, SideSize 0.5 and Ply 0.05 this is 9.35 * 2 + 24 = 42.7.
         SingModel_Wd = ((SH + (SH - 0.25) + SideSize + Ply * 2) * 2) + SL
@@ -1082,7 +1083,7 @@ Public Class BA004_Frm_上掀式襯底盒
             If i = 1 Then
                 movew = 0
             Else
-                movew = movew + SingModel_Wd - UseCommon_distance
+                movew = movew + SingModel_Wd - UseCommon_distance + Gap_W
 
             End If
             If mw = 1 Then movehei = 0
@@ -1114,7 +1115,7 @@ Public Class BA004_Frm_上掀式襯底盒
                     S1 = Draw.ActivePage.Layers(My.Resources.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     S1.Name = "Dstr_BoxGroup" & mw
 
-                    movehei = movehei + singModel_Hd + Gap_W
+                    movehei = movehei + singModel_Hd + Gap_H
                     S1.Move(movehei, movew)
 
                 End If
