@@ -619,7 +619,7 @@ Public Class BA008_Frm_塑膠提把手提盒
         '橡皮圈插孔大小 直徑寬度高
         If SH > 15 Then
             InsertSize = 3
-        ElseIf SH < 15 And SH > 2 Then
+        ElseIf SH <= 15 And SH > 2 Then
             InsertSize = 2
         Else
             InsertSize = SH - 0.2
@@ -661,11 +661,11 @@ Public Class BA008_Frm_塑膠提把手提盒
         ' copy 67.5 wide and 33.9 high.
         SingModel_Wd = (SH + SW) * 2 + PostSideSize
         singModel_Hd = TomSize + SL + SW + 2 - 0.1
-        Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+        Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         ' Every second row is turned 180° and nests into the row above, so one UseCommon_distance
         ' is taken off per full pair of rows. Model_H=3 takes off 2.1 once, Model_H=4 takes it off
         ' twice.
-        Heig_Size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)
+        Heig_Size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)
         ' A sheet taller than wide is swapped to landscape, and TurnTo_Flage sends the layout
         ' through 拼版轉向, which turns each copy by -90°.
         If Heig_Size > Wid_Size Then
