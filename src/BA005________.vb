@@ -216,7 +216,7 @@ Class BA005_Frm_上掀盒母子扣
         TonDH = Val(TxtTonWd2.Text) / 10
         Model_W = Model_W1
         Model_H = Model_H1
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)
@@ -526,8 +526,8 @@ Class BA005_Frm_上掀盒母子扣
         Next
     End Sub
     ''' <summary>
-    ''' Same layout with the page turned. Rows and columns swap, so Move takes (my1, mx) and the
-    ''' gaps trade places.
+    ''' Same layout with the page turned. Rows and columns swap, so Move takes (my1, mx), while each
+    ''' gap stays with the box side it was sized with in 計算A.
     ''' </summary>
     Sub 拼版轉向()
         Dim Wn As Integer, Hn As Integer
@@ -553,7 +553,7 @@ Class BA005_Frm_上掀盒母子扣
             If Wn = 1 Then
                 mx = 0
             Else
-                mx = mx + SingModel_Wd - UseCommon_distance + Gap_H
+                mx = mx + SingModel_Wd - UseCommon_distance + Gap_W
             End If
             If Hn = 1 Then my1 = 0
             my1 = 0
@@ -566,7 +566,7 @@ Class BA005_Frm_上掀盒母子扣
                             S2 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                         End If
                         S2.Name = "Dstr_BoxGroup" & Hn
-                        If Hn = 1 Then my1 = 0 Else my1 = my1 + singModel_Hd + Gap_W
+                        If Hn = 1 Then my1 = 0 Else my1 = my1 + singModel_Hd + Gap_H
                         S2.Move(my1, mx)
                     End If
                 Else
@@ -576,7 +576,7 @@ Class BA005_Frm_上掀盒母子扣
                         S2 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     End If
                     S2.Name = "Dstr_BoxGroup" & Hn
-                    my1 = my1 + singModel_Hd + Gap_W
+                    my1 = my1 + singModel_Hd + Gap_H
                     S2.Move(my1, mx)
 
                 End If
