@@ -648,7 +648,7 @@ Public Class BA006_Frm_一體成型手提盒型一
         SW = (Val(txt_SizeDep.Text)) / 10
         SH = (Val(txt_SizeHieght.Text)) / 10
         '規格
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         ' Grip_Size is kept in cm. An unmatched unit leaves its previous value.
         Select Case bLabPrintUnit
             Case My.Resources.公分
@@ -721,10 +721,10 @@ Public Class BA006_Frm_一體成型手提盒型一
         ' Single box footprint in cm. With the default 250 x 80 x 180 mm (SL 25, SW 8, SH 18) and
         ' a tuck bottom, width is (25+8)*2+1.5 = 67.5 and height is 6+18+8+2-0.2 = 33.8.
         singModel_Hd = TomSize + SH + SW + 2 - 0.2
-        wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+        wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         ' One UseCommon_distance comes off for each pair of rows. For 3 rows of 33.8 with no gap:
         ' 101.4 - 1.8 = 99.6.
-        heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - (UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)) 'modif 2005/06/08
+        heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - (UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)) 'modif 2005/06/08
 
 
         '把大的值給寬度wid_size,小的值給高度heig_size, heig_size ' 2005/07/08
