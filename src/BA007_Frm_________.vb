@@ -228,14 +228,14 @@ Public Class BA007_Frm_一體成型手提盒型二
         SingModel_Wd = (SL + SW) * 2 + PostSideSize '單一模件寬
         singModel_Hd = TomSize + SH + SW + TonHeight - A_Size
         ' n pieces across have n - 1 gaps. Example: 2 pieces of 37.5 with a gap of 0.5 give 75.5.
-        Wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1) '計算出A所需的寬
+        Wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1) '計算出A所需的寬
         ' Rows nest head to tail, so each gap between rows gives back an overlap, alternating
         ' UseCommon_distance and UseCommon_distance2. Model_H = 4 takes off two of the first and
         ' one of the second. Model_H = 3 takes off one of each.
         If Model_H Mod 2 = 0 Then
-            Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2 - 1)
+            Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2 - 1)
         Else
-            Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
+            Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
         End If
         ' A sheet taller than wide is swapped to landscape, and TurnTo_Flage sends drawing to
         ' 拼版轉向. The swap comes before the margins, so Paper_Gap * 2 lands on the long side.
@@ -292,10 +292,10 @@ Public Class BA007_Frm_一體成型手提盒型二
 
 
             Dim P As Double
-            ' Sheets needed is orders divided by pieces per sheet, kept to one decimal and raised
-            ' to the next whole number when a tenth remains. 1000 boxes at 6 per sheet gives
-            ' 166.7, then 167.
-            P = Val(Format((AppraiseNumber / (Model_W * Model_H)), "#######.#"))
+            ' Sheets needed is orders divided by pieces per sheet, raised to the next whole
+            ' number when any remainder is left. 1000 boxes at 6 per sheet gives 166.67, then
+            ' 167.
+            P = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If ((P * 10) Mod 10) <> 0 Then
                 P = P - ((P * 10 Mod 10) / 10) + 1
             End If
@@ -352,7 +352,7 @@ Public Class BA007_Frm_一體成型手提盒型二
                             Y1 = Y1 + singModel_Hd + Gap_H - UseCommon_distance2
                         End If
                     Else
-                        Y1 = Y1 + singModel_Hd + Gap_H - UseCommon_distance
+                        Y1 = Y1 + singModel_Hd + Gap_H - If(i Mod 2 = 0, UseCommon_distance, UseCommon_distance2)
                     End If
 
                     S1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
