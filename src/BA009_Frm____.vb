@@ -552,7 +552,7 @@ Public Class BA009_Frm_斜蓋盒
         ' The cap applies after the tiers, e.g. SH 9.8 gives 5.39, but SW 8.6 caps it to 4.1.
         If EarSize >= SW / 2 Then EarSize = SW / 2 - 0.2
 
-        Sb = Math.Sqrt(SW2 ^ 2 + SW2 * 2)
+        Sb = Math.Sqrt(SW2 ^ 2 + SW2 ^ 2)
 
         UseCommon_distance = Sb - SW + SW + InsertSize - EarSize
         If RadioButton6.Checked = True Then
@@ -564,17 +564,17 @@ Public Class BA009_Frm_斜蓋盒
         SingModel_Wd = (SL + SW) * 2 + InsertSize
 
         singModel_Hd = SS1 + (SH - SW / 2) + Sb + SW / 2 + InsertSize
-        Wid_Size = SingModel_Wd * (Model_W) + Gap_H * (Model_W - 1)
+        Wid_Size = SingModel_Wd * (Model_W) + Gap_W * (Model_W - 1)
 
 
         If Model_H Mod 2 = 0 Then '偶數
 
             ' Overlapping rows: each pair of rows nests by UseCommon_distance2, Model_H \ 2 times,
             ' so 3 rows subtract it once and 4 rows twice. Both branches give the same result.
-            Heig_Size = (singModel_Hd) * (Model_H) + Gap_W * (Model_H - 1) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
+            Heig_Size = (singModel_Hd) * (Model_H) + Gap_H * (Model_H - 1) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
 
         Else '奇數
-            Heig_Size = (singModel_Hd) * (Model_H) + Gap_W * (Model_H - 1) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
+            Heig_Size = (singModel_Hd) * (Model_H) + Gap_H * (Model_H - 1) - UseCommon_distance2 * ((Model_H - Model_H Mod 2) / 2)
         End If
 
         ' A sheet taller than it is wide is swapped to landscape, and TurnTo_Flage makes 開始繪製 use
