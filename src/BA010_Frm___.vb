@@ -90,6 +90,7 @@ Public Class BA010_Frm_袖套
             全螢幕預覽()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -278,7 +279,7 @@ Public Class BA010_Frm_袖套
             If A = 1 Then
                 movexx = 0
             Else
-                movexx = movexx + SingModel_Wd - UseCommon_distance + Gap_H
+                movexx = movexx + SingModel_Wd - UseCommon_distance + Gap_W
             End If
             If n1 = 1 Then
                 moveyy = 0
@@ -296,7 +297,7 @@ Public Class BA010_Frm_袖套
                         If n1 = 1 Then
                             moveyy = 0
                         Else
-                            moveyy = moveyy + singModel_Hd + Gap_W
+                            moveyy = moveyy + singModel_Hd + Gap_H
                         End If
                         ' The layout is rotated, so the row offset goes to x and the column offset
                         ' to y.
@@ -309,7 +310,7 @@ Public Class BA010_Frm_袖套
                         s2 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate '新增旋轉物件
                     End If
                     s2.Name = "Dstr_BoxGroup" & n1
-                    moveyy = moveyy + singModel_Hd + Gap_W
+                    moveyy = moveyy + singModel_Hd + Gap_H
                     s2.Move(moveyy, movexx)
                 End If
             Next n1
@@ -330,7 +331,7 @@ Public Class BA010_Frm_袖套
         SL = Val(txt_SizeRL.Text) / 10
         SW = Val(txt_SizeDep.Text) / 10
         SH = Val(txt_SizeHieght.Text) / 10
-        Paper_Gap = txtPaper_Gap.Text / 10 '捶邊
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10 '捶邊
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)
@@ -423,7 +424,7 @@ Public Class BA010_Frm_袖套
             Dim m_temper As Double
             ' Sheet count rounds up: 1000 pieces at 3 per sheet gives 333.3, then 334. Model_W and
             ' Model_H must both be at least 1.
-            m_temper = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            m_temper = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If m_temper * 10 Mod 10 <> 0 Then
                 m_temper = (m_temper - ((m_temper * 10) Mod 10) / 10) + 1
             End If
