@@ -188,16 +188,16 @@ Public Class BA011_Frm_裝瓶盒
         SingModel_Wd = (SH + SW) * 2 + InsertSize - Walensize '算單模寬
         ' Two tuck segments plus the body length. Example: (1+3.9+1)*2+10 = 21.8 cm.
         singModel_Hd = (InsDep + (SH - B_Size) + InsDep) * 2 + SL '算單模高
-        ' With more than one column, one extra glue-flap width is allowed for the even rows, which
+        ' With more than one column or row, one extra glue-flap width is allowed for the even rows, which
         ' 拼版 shifts by InsertSize.
-        If Model_W > 1 Then
-            Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1) + InsertSize
+        If Model_W > 1 Or Model_H > 1 Then
+            Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1) + InsertSize
         Else
-            Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+            Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         End If
 
-        ' Example: singModel_Hd=21.8, Model_H=2, Gap_W=0 gives 43.6-4.1 = 39.5 cm.
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        ' Example: singModel_Hd=21.8, Model_H=2, Gap_H=0 gives 43.6-4.1 = 39.5 cm.
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         ' The sheet is kept landscape (width ≥ height). TurnTo_Flage makes 開始繪製 lay out with 拼版轉向
         ' instead of 拼版.
@@ -536,10 +536,11 @@ Public Class BA011_Frm_裝瓶盒
             CX(20) = Ax(24) : CY(20) = Ay(24)
         End If
 
-        ' CX/CY 21–22 and 25–28 are filled only by 繪製內襯 (case 0 and the mirrored case), so both
+        ' CX/CY 21–28 are filled only by 繪製內襯 (case 0 and the mirrored case), so both
         ' 繪製內襯 calls must run before K_Line().
         LineGO1(CX, CY, 19, 20, 1)    '--第一側襯
         LineGO1(CX, CY, 21, 22, 1)    '第二側襯
+        LineGO1(CX, CY, 23, 24, 1)
         sX.Curve.CopyAssign(crv) : sX.Fill.ApplyNoFill : sX.Name = "Dstr_Boxk_Line"
         SetOutLineColor(1, sX)
 
