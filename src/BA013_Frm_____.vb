@@ -96,6 +96,7 @@ Public Class BA013_Frm_開窗蓋盒
             Call 全螢幕預覽()
         Catch exp As Exception
             Dim em1 As String = exp.Message.ToString()
+            MessageBox.Show(em1)
         End Try
     End Sub
     Public Overrides Function 計算A(ByVal Model_W1 As Single, ByVal Model_H1 As Single, ByRef pmw As Single, ByRef pmh As Single, ByRef LIN1 As Single, ByRef PAPER1 As Single, ByVal isPicture As Boolean) As Integer
@@ -120,7 +121,7 @@ Public Class BA013_Frm_開窗蓋盒
         ' SRag is not divided by 10, unlike the other window sizes.
         SRag = Val(TextBoxSR.Text)
 
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
 
         ' The grip is entered in the print unit, not millimetres, and converted to cm. An
         ' unmatched unit leaves the previous value.
@@ -186,11 +187,10 @@ Public Class BA013_Frm_開窗蓋盒
         If EarSize >= SW / 2 Then
             EarSize = SW / 2 - 0.2
         End If
+        InsertSize = 取得糊邊尺寸(SH) '進位的糊邊
         If EarSize > (SH + InsertSize) / 2 Then
             EarSize = (SH + InsertSize) / 2 '小耳 
         End If
-
-        InsertSize = 取得糊邊尺寸(SH) '進位的糊邊
         UseCommon_distance = SH - InsertSize + 0.5
         UseCommon_distance = (SH + InsertSize)
 
@@ -202,11 +202,11 @@ Public Class BA013_Frm_開窗蓋盒
         SingModel_Wd = H3 + H2 + SW + SH + W1 + H1 + W2 + InsertSize
         singModel_Hd = (SH + InsertSize) * 2 + SL
 
-        Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+        Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         ' Adjacent rows overlap by UseCommon_distance (SH + InsertSize), so each row after the
         ' first adds singModel_Hd plus the gap minus that strip. The tiling loops step by the same
         ' amount.
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         Dim TomSize As Single
         ' The longer side becomes the sheet width, and TurnTo_Flage makes 開始繪製 use the turned
