@@ -398,10 +398,10 @@ Public Class BA014_Frm_吊掛盒
         If RadioButton7.Checked = True Then
             SingModel_Wd = ((SW + SH) * 2) + InsertSize - Walensize ' 單個模型的寬
             singModel_Hd = SH * 2 + 1 + SL + TomSize ' 單個模型的高
-            Wid_Size = ((SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))) ' 拼版寬
+            Wid_Size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))) ' 拼版寬
             ' Model_W boxes wide and Model_H boxes high, with Model_W-1 and Model_H-1 gaps between
             ' them.
-            Heig_Size = (((singModel_Hd * Model_H) + (Gap_W * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)))
+            Heig_Size = (((singModel_Hd * Model_H) + (Gap_H * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)))
         ElseIf RadioButton8.Checked = True Then '雙蓋
             SingModel_Wd = ((SW + SH) * 2) + InsertSize - Walensize ' 單個模型的寬
             singModel_Hd = (InsertSize + (SH - YC) + SL + SH + SH + 1)
@@ -418,9 +418,9 @@ Public Class BA014_Frm_吊掛盒
             If PastLeft_Check.Checked = True And Model_H > 1 Then
                 ' With a left glue flap, 拼版雙蓋盒 shifts every even row right by InsertSize, so the
                 ' sheet gets that much extra width.
-                Wid_Size = ((SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + (InsertSize))
+                Wid_Size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + (InsertSize))
             Else
-                Wid_Size = ((SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)))
+                Wid_Size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)))
             End If
             ' I1 counts the odd rows after the first. In 拼版雙蓋盒 those rows are pulled up by
             ' UseCommon_distance1, while even rows use UseCommon_distance. Model_H=5 gives rows 3
@@ -433,12 +433,12 @@ Public Class BA014_Frm_吊掛盒
             Else
                 I1 = (Model_H - 2) / 2
             End If
-            Heig_Size = ((((singModel_Hd * Model_H) + (Gap_W * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))) - (UseCommon_distance1 * I1))
+            Heig_Size = ((((singModel_Hd * Model_H) + (Gap_H * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))) - (UseCommon_distance1 * I1))
         Else
             SingModel_Wd = ((SW + SH) * 2) + InsertSize - Walensize ' 單個模型的寬
             singModel_Hd = SH * 2 + 1 + SL + TomSize ' 單個模型的高
-            Wid_Size = ((SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))) ' 拼版寬
-            Heig_Size = (((singModel_Hd * Model_H) + (Gap_W * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)))
+            Wid_Size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))) ' 拼版寬
+            Heig_Size = (((singModel_Hd * Model_H) + (Gap_H * (Model_H - 1))) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)))
         End If
         Dim Tt As Single
         ' The sheet is kept landscape. When the layout is taller than wide, the sizes swap and
