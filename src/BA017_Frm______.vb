@@ -535,9 +535,8 @@ Public Class BA017_Frm_吊掛斜邊盒
         ButterflyW = Val(TxtTonWd.Text) / 10
         ButterflyH = Val(TxtTonHd.Text) / 10
 
-        ' CDbl throws on empty or non-numeric text where Val would give 0, and the error goes up
-        ' to the caller.
-        Paper_Gap = CDbl(txtPaper_Gap.Text) / 10
+        ' Empty or non-numeric text counts as 0, as in the other fields.
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
 
 
         ' CInt rounds half to even, so 2.5 becomes 2.
@@ -650,7 +649,7 @@ Public Class BA017_Frm_吊掛斜邊盒
             MoveY = InsertSize + SH + SL + SH + Paper_Gap
             MoveX = InsertSize + Paper_Gap
         Else
-            MoveY = TomSize + SL + SH
+            MoveY = TomSize + SL + SH + Paper_Gap
             MoveX = InsertSize + Paper_Gap
         End If
         ' Paper_Gap goes on both sides of the width but only once on the height, together with 0.5
@@ -688,9 +687,9 @@ Public Class BA017_Frm_吊掛斜邊盒
 
 
         Dim LinA1 As Double
-        ' Copies divided by boxes per sheet, kept to one decimal, then raised to the next whole
-        ' sheet: 1000 copies at 2 × 3 gives 166.7, then 167.
-        LinA1 = Val(Format((AppraiseNumber / (Model_W * Model_H)), "#######.#"))
+        ' Copies divided by boxes per sheet, raised to the next whole sheet: 1000 copies at
+        ' 2 × 3 gives 166.7, then 167.
+        LinA1 = Ceiling(AppraiseNumber / (Model_W * Model_H))
 
         If (LinA1 * 10) Mod 10 <> 0 Then
 
