@@ -101,7 +101,7 @@ Public Class BA018_Frm_方型中折盒
                         S1.Move(ponitX, ponitY)
                     End If
                 Else
-                    ponitX = ponitX + SingModel_Wd + Gap_H - (TunkoH - (PLY / 2))
+                    ponitX = ponitX + SingModel_Wd + Gap_W - (TunkoH - (PLY / 2))
                     S1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     S1.Name = "Dstr_BoxGroup" & jj
                     If hh Mod 2 = 0 Then
