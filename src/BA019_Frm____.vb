@@ -149,6 +149,7 @@ Public Class BA019_Frm_三角盒
         ' Each tab is drawn unrotated at its anchor point, then turned about that point to lie
         ' along the triangle edge.
         S.RotateEx(60, AX(1), AY(1))
+        S1.Selected = False
         crv = Draw.ActiveDocument.CreateCurve
         S1 = Draw.ActiveLayer.CreateLineSegment(AX(0), AY(0), AX(0), AY(0))
         舌扣三(AX(4), AY(4), TunkoW, TunkoH, Ply, 1)
@@ -345,8 +346,8 @@ Public Class BA019_Frm_三角盒
 
         Model_W = Model_W1
         Model_H = Model_H1
-        ' CDbl throws on empty or non-numeric text, where Val would give 0.
-        Paper_Gap = CDbl(txtPaper_Gap.Text) / 10
+        ' Val gives 0 for empty or non-numeric text.
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Grip_Size = Val(txtGrip_Size.Text) / 10
 
         ' For cm the grip is read as entered, and inch and 寸 values are converted to cm. Any other
@@ -388,7 +389,7 @@ Public Class BA019_Frm_三角盒
         D10 = D7 * H1 / SW
         D9 = Math.Sqrt(D7 ^ 2 - D10 ^ 2)
         dSW = (H2 + H10) * SW / H2
-        H11 = Math.Atan(60) * H10
+        H11 = Math.Tan(60 * Math.PI / 180) * H10
         D8 = D7 + TunkoW - Ply * 2
         D11 = D8 * H1 / SW
         D12 = Math.Sqrt(D8 ^ 2 - D11 ^ 2)
@@ -400,8 +401,8 @@ Public Class BA019_Frm_三角盒
         SingModel_Wd = SW * 3 + SideSize
         singModel_Hd = SH + H1 * 2
 
-        wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
-        heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
+        heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         ' If the layout is taller than wide, the sheet dimensions are swapped. TurnTo_Flage then
         ' makes 繪製盒型 use 拼版轉向, which turns the box by -90° before placing copies.
