@@ -309,7 +309,7 @@ Public Class BA020_Frm_六面盒
         mod_DrawStar1.SW = Val(txt_SizeRL.Text) / 10
         mod_DrawStar1.SH = Val(txt_SizeHieght.Text) / 10
         mod_DrawStar1.SL = Val(txt_SizeDep.Text) / 10
-        Paper_Gap = CDbl(txtPaper_Gap.Text) / 10    '邊紙
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10    '邊紙
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)
@@ -334,12 +334,12 @@ Public Class BA020_Frm_六面盒
         ' wide; singModel_Hd below would be (10 + 5) * 2 + 1 = 31.
         SingModel_Wd = SL + (SH + InsertSize) * 2   '單一模寬版
         singModel_Hd = (SW + SH) * 2 + InsertSize   '單一模的高版
-        wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1) - UseCommon_distance * (Model_W - 1)
+        wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1) - UseCommon_distance * (Model_W - 1)
         If Model_W > 1 Then
             ' The extra SH / 2 covers the even columns, which 拼版 and 拼版轉向 shift by SH / 2.
-            heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) + (mod_DrawStar1.SH / 2)
+            heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) + (mod_DrawStar1.SH / 2)
         Else
-            heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1)
+            heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1)
         End If
         ' A sheet taller than wide is swapped, and TurnTo_Flage makes 繪製盒型 use 拼版轉向 instead of 拼版.
         If heig_size > wid_size Then  'True表示轉向
@@ -378,7 +378,7 @@ Public Class BA020_Frm_六面盒
             Dim x1 As Double
             ' Sheets needed are the run divided by the pieces per sheet, rounded up to a whole
             ' sheet: 1000 / 3 = 333.3 becomes 334.
-            x1 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            x1 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If x1 * 10 Mod 10 <> 0 Then x1 = x1 - (((x1 * 10) Mod 10) / 10) + 1
             ' Sheets are split into reams of 500 and leftover sheets: 1200 sheets gives 2 reams
             ' and 200 sheets.
