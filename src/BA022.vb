@@ -144,7 +144,7 @@ Public Class BA022_Frm_吊掛盒型二
           S1.Name = "Dstr_BoxGroup" & modw
           If modw Mod 2 = 0 Then
             S1.Rotate(180.0)
-            If PastLeft_Check.Checked Then Pth1 = Pth1 - InsertSize
+            If PastLeft_Check.Checked And w = 1 Then Pth1 = Pth1 - InsertSize
           End If
           If w > 1 Then Pth1 = Pth1 + SingModel_Wd + Gap_W
           S1.Move(Ptw1, Pth1)
@@ -366,7 +366,7 @@ Public Class BA022_Frm_吊掛盒型二
     SH = Val(txt_SizeDep.Text) / 10
     SW = Val(txt_SizeRL.Text) / 10
     SL = Val(txt_SizeHieght.Text) / 10
-    Paper_Gap = txtPaper_Gap.Text / 10
+    Paper_Gap = Val(txtPaper_Gap.Text) / 10
     Dim tempW, TempH, tempEar, tempTon As Single
     Dim ModlCount As Integer
     ' Grip_Size is held in cm. A unit string not listed here leaves it unchanged.
@@ -462,26 +462,26 @@ Public Class BA022_Frm_吊掛盒型二
       UseCommon_distance = (SH + 1) - InsertSize
       UseCommon_distance1 = (SH + 1) - InsertSize
       If Model_H = 1 Then
-        Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+        Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
       Else
         If PastLeft_Check.Checked Then
           If Model_H > 1 Then
-            Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + InsertSize
+            Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + InsertSize
           Else
-            Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+            Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
           End If
         Else
           If Model_H > 1 Then
-            Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+            Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
           Else
-            Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + InsertSize
+            Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + InsertSize
           End If
         End If
       End If
       ' Every second row is turned 180° and nests into the row before it, saving
-      ' UseCommon_distance per pair. For example, 3 rows of 29.75 give 3 × 29.75 + 2 × Gap_W - 1 ×
+      ' UseCommon_distance per pair. For example, 3 rows of 29.75 give 3 × 29.75 + 2 × Gap_H - 1 ×
       ' UseCommon_distance.
-      Heig_Size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2))
+      Heig_Size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2))
     ElseIf RadioButton8.Checked Then
       SingModel_Wd = (SW + SH) * 2 + InsertSize - Walensize
       singModel_Hd = InsertSize + (SH - YC) + SL + SH + SH + 1
@@ -500,9 +500,9 @@ Public Class BA022_Frm_吊掛盒型二
         UseCommon_distance1 = SH + InsertSize - earsize
       End If
       If PastLeft_Check.Checked And Model_H > 1 Then
-        Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + InsertSize
+        Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + InsertSize
       Else
-        Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+        Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
       End If
       ' With two rows or fewer there is no UseCommon_distance1 join, so ModlCount is 0.
       If Model_H <= 2 Then ModlCount = 0 : GoTo abc
@@ -515,25 +515,25 @@ abc:
       ' Row joins alternate. Model_H \ 2 joins overlap by UseCommon_distance and ModlCount joins
       ' overlap by UseCommon_distance1, making Model_H - 1 joins in all. For example, 4 rows give
       ' 2 and 1, and 5 rows give 2 and 2. 拼版雙蓋盒 steps its rows the same way.
-      Heig_Size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2)) - UseCommon_distance1 * ModlCount
+      Heig_Size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2)) - UseCommon_distance1 * ModlCount
     Else
       SingModel_Wd = (SW + SH) * 2 + InsertSize - Walensize
       singModel_Hd = SH * 2 + 1 + SL + TomSize
       '單支
       If PastLeft_Check.Checked Then
         If Model_H > 1 Then
-          Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + InsertSize
+          Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + InsertSize
         Else
-          Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+          Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
         End If
       Else
         If Model_H > 1 Then
-          Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+          Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
         Else
-          Wid_Size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+          Wid_Size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
         End If
       End If
-      Heig_Size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2))
+      Heig_Size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (((Model_H) - (Model_H Mod 2)) / 2))
       UseCommon_distance = (SH + 1) - InsertSize
       UseCommon_distance1 = (SH + 1) - InsertSize
     End If
@@ -744,7 +744,7 @@ abc:
           If w > 1 Then
             If PastLeft_Check.Checked Then
               If RadioButton8.Checked Then
-              ElseIf Model_H > 1 Then
+              ElseIf Model_H Mod 2 = 0 Then
                 Ptw1 -= InsertSize
               End If
             End If
@@ -761,6 +761,7 @@ abc:
               If PastLeft_Check.Checked Then Ptw1 += InsertSize
             Else
               Pth1 = Pth1 + singModel_Hd + Gap_H
+              If PastLeft_Check.Checked Then Ptw1 -= InsertSize
             End If
           Else
             If PastLeft_Check.Checked Then
@@ -837,7 +838,7 @@ abc:
           S1.Name = "Dstr_BoxGroup" & modw
           If modw Mod 2 = 0 Then
             S1.Rotate(180.0)
-            If PastLeft_Check.Checked Then Pth1 = Pth1 - InsertSize
+            If PastLeft_Check.Checked And w = 1 Then Pth1 = Pth1 - InsertSize
           End If
           If w > 1 Then Pth1 = Pth1 + SingModel_Wd + Gap_W
           S1.Move(Ptw1, Pth1)
