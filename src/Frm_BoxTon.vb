@@ -99,7 +99,7 @@ Public Class BA012_Frm_立體摺邊盒
             aLayer = aDoc.Pages(1).CreateLayer(My.Resources.尺寸台紙)
             Dim bliX As Single = 0.3, bliy As Single = -1
             ' Multiplying by 10 turns the cm fields back into the mm that were typed in.
-            UsersName(bliX, bliy, CStr(SL * 10) & " X " & CStr(SW * 10) & " X " & CStr(SH * 10) & "mm  紙大: " & CStr(Val(LabPaperWd.Text)) & " X " & CStr(Val(LabPaperHd.Text)) & comPaperUnit.Text)
+            UsersName(bliX, bliy, CStr(SL * 10) & " X " & CStr(SW * 10) & " X " & CStr(SsH * 10) & "mm  紙大: " & CStr(Val(LabPaperWd.Text)) & " X " & CStr(Val(LabPaperHd.Text)) & comPaperUnit.Text)
             立體摺邊上蓋盒()
             ' 計算A sets TurnTo_Flage when the layout was taller than wide and the page was swapped,
             ' so the copies must be laid out turned.
@@ -228,7 +228,7 @@ Public Class BA012_Frm_立體摺邊盒
                         End If
                     Else
                         If aa > 1 Then
-                            MoveXX = MoveXX + singModel_Hd + Gap_W
+                            MoveXX = MoveXX + singModel_Hd + Gap_H
                         End If
 
                     End If
@@ -1042,7 +1042,7 @@ Public Class BA012_Frm_立體摺邊盒
         SsH = Val(txt_SizeHieght.Text) / 10
         SW = Val(txt_SizeDep.Text) / 10
         SL = Val(txt_SizeRL.Text) / 10
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)
@@ -1081,8 +1081,8 @@ Public Class BA012_Frm_立體摺邊盒
         SingModel_Wd = (SE + Sh1 + SD + SH) * 2 + SL
         singModel_Hd = SE + SH + SD + SsH + SW + SsH + SW + (SW - A_SIZE) + SD + SH + SE
         ' For example, 2 columns with zero gaps give 48.4 * 2 - 14.2 = 82.6 cm.
-        Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1) - UseCommon_distance * (Model_W - 1)
-        Heig_Size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) + SE
+        Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1) - UseCommon_distance * (Model_W - 1)
+        Heig_Size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) + SE
         ' The longer side always becomes the page width. TurnTo_Flage tells 開始繪製 to use the turned
         ' layout.
         If Heig_Size > Wid_Size Then
