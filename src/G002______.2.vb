@@ -17,8 +17,8 @@ Namespace DrawMarker
             SW = Val(TextBox5.Text) / 10
             SL = Val(TextBox6.Text) / 10
             SH = Val(TextBox7.Text) / 10
-            ' Unlike Val, CDbl throws on empty or non-numeric text.
-            Paper_Gap = CDbl(txtPaper_Gap.Text) / 10
+            ' Like the other boxes, Val reads empty or non-numeric text as zero.
+            Paper_Gap = Val(txtPaper_Gap.Text) / 10
             Select Case labPrintUnit.Text
                 Case My.Resources.公分
                     Grip_Size = Val(txtGrip_Size.Text)
@@ -50,12 +50,6 @@ Namespace DrawMarker
 
                 RLwd = (SW - Swa) / 2
 
-                If RLwd <= 3 Then
-                    O_Size = (RLwd - Paper_Depth) / 2
-                Else
-                    O_Size = RLwd / 3
-                End If
-
                 If RadioButton1.Checked = True Then
                     Paper_Depth = 0.1
                 ElseIf RadioButton2.Checked = True Then
@@ -64,6 +58,12 @@ Namespace DrawMarker
                     Paper_Depth = 0.3
                 ElseIf RadioButton4.Checked = True Then
                     Paper_Depth = Val(TextBox4.Text) / 10
+                End If
+
+                If RLwd <= 3 Then
+                    O_Size = (RLwd - Paper_Depth) / 2
+                Else
+                    O_Size = RLwd / 3
                 End If
 
                 SingModel_Wd = SW
@@ -77,7 +77,7 @@ Namespace DrawMarker
 
                 ' Stacked models share UseCommon_distance, so it is taken off once per joint. For
                 ' example, with two rows: 2*38.4-9.8 plus one gap.
-                Heig_Size = (singModel_Hd * Model_H + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1)))
+                Heig_Size = (singModel_Hd * Model_H + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1)))
 
                 '先判斷方向
                 If Heig_Size > Wid_Size Then
