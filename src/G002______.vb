@@ -122,6 +122,10 @@ Partial Public Class G002左右支架型二frm
 
 
             計算()
+            If SW - Swa < 2 Then
+                Me.WindowState = FormWindowState.Normal
+                Exit Sub
+            End If
 
             Draw.Unit = 4
             S0 = Draw.CreateDocument
@@ -353,12 +357,6 @@ Partial Public Class G002左右支架型二frm
         Sh2 = SH / 2
         SLa2 = SL / 2
         RLwd = (SW - Swa) / 2           '一邊凹槽寬度
-        ' The claw width depends on the recess side: RLwd 4.5 gives O_Size 1.5.
-        If RLwd <= 3 Then
-            O_Size = (RLwd - Paper_Depth) / 2
-        Else
-            O_Size = RLwd / 3          '爪子寬度
-        End If
         If RadioButton1.Checked = True Then            '選擇台紙厚度
             Paper_Depth = 0.1
         ElseIf RadioButton2.Checked = True Then
@@ -367,6 +365,12 @@ Partial Public Class G002左右支架型二frm
             Paper_Depth = 0.3
         ElseIf RadioButton4.Checked = True Then
             Paper_Depth = Val(TextBox4.Text) / 10
+        End If
+        ' The claw width depends on the recess side: RLwd 4.5 gives O_Size 1.5.
+        If RLwd <= 3 Then
+            O_Size = (RLwd - Paper_Depth) / 2
+        Else
+            O_Size = RLwd / 3          '爪子寬度
         End If
 
         '高
