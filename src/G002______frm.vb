@@ -235,8 +235,8 @@ Partial Public Class G002左右支架型二frm
                             Totalmod = modl
                             ListBox1.Text = str
                             Lowprice = Price
+                            Printprice = II
                         End If
-                        Printprice = II
                     ElseIf Price < Lowprice Then
                         Totalmod = modl
                         ListBox1.Text = str
