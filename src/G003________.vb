@@ -37,6 +37,10 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
 
             '新增文件
             Call 計算()
+            If SW - swa < 2 Then
+                WindowState = FormWindowState.Normal
+                Exit Sub
+            End If
             Call SetNewPage()
             Draw.Unit = 4
             oRange = Draw.activedocument
@@ -81,7 +85,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
         Model_H = Val(labModel_H.Text)      '上下幾開
         Model_W = Val(labModel_W.Text)     '左右幾開
 
-        Paper_Gap = txtPaper_Gap.Text / 10        '四邊留白
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10        '四邊留白
         ' If the unit label matches none of the cases, Grip_Size keeps its previous value.
         Select Case labPrintUnit.Text
             Case My.Resources.公分
@@ -135,7 +139,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
 
         '----------上下-左右-頁邊距-前後高-底圖(圖)------------
         Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
-        Heig_Size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Heig_Size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         ' The longer side is kept as the width, and the flag records that the layout is turned.
         If Heig_Size > Wid_Size Then
@@ -229,7 +233,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
 
         '----------上下-左右-頁邊距-前後高-底圖(圖)------------
         Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
-        Heig_Size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Heig_Size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
         If Heig_Size > Wid_Size Then
 
 
