@@ -170,8 +170,8 @@ Partial Public Class G003_左右_支架型三frm
                                 Totalmod = modl
                                 ListBox1.Text = Str1
                                 MPNow = MP
+                                ListBoxIndex = Index
                             End If
-                            ListBoxIndex = Index
                         ElseIf MP < MPNow Then
                             Totalmod = modl
                             ListBox1.Text = Str1
