@@ -120,7 +120,7 @@ Partial Public Class G003_左右_支架型三frm
         AX(19) = AX(18) - H2 : AY(19) = AY(18)
         AX(20) = AX(19) - (h3 - R1 * 2) : AY(20) = AY(19)
         LineGO1(AX, AY, 17, 20, 0)
-        LeftRadianNew(AX(20), AY(20), R1, 0, 3, 0)
+        LeftRadianNew(AX(20), AY(20), R1, 0, 3, 1)
 
         AX(21) = AX(20) - R1 : AY(21) = AY(20) + R1
         AX(22) = AX(21) : AY(22) = AY(21) + (H4 - R1)
