@@ -98,6 +98,10 @@ Public Class G013格板襯底frm
             Me.WindowState = FormWindowState.Minimized
 
             計算()
+            If SH - sh1 < 1 Or SL - SL1 < 1 Or (Val(txt_SizeRL.Text) - Val(TextBoxSW.Text)) / 10 < 1 Then
+                Me.WindowState = FormWindowState.Normal
+                Exit Sub
+            End If
             Draw.Unit = 4 '設定繪圖單位為mm
 
             MasterPage = Draw.CreateDocument  '建立新檔
@@ -148,7 +152,7 @@ Public Class G013格板襯底frm
             MsgBox(My.Resources.裡面的深度)
             Exit Sub
         End If
-        If ((Val(txt_SizeDep.Text) - Val(TextBoxSL.Text)) / 10) < 1 Then
+        If ((Val(txt_SizeRL.Text) - Val(TextBoxSW.Text)) / 10) < 1 Then
             MsgBox(My.Resources.裡面的寬度)
             Exit Sub
         End If
@@ -164,7 +168,7 @@ Public Class G013格板襯底frm
         ' search.
         Model_H = Val(labModel_H.Text)
         Model_W = Val(labModel_W.Text)
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         ' The grip size is converted to cm from the press's own unit so it can be added to the cm
         ' sheet height.
         Select Case labPrintUnit.Text
@@ -188,7 +192,7 @@ Public Class G013格板襯底frm
         UseCommon_distance = 0
 
         Wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - (UseCommon_distance * (Model_H - 1))
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - (UseCommon_distance * (Model_H - 1))
         If Heig_size > Wid_size Then
             Dim SplitSize As Single
             SplitSize = Heig_size
@@ -233,7 +237,7 @@ Public Class G013格板襯底frm
             MsgBox(My.Resources.裡面的深度)
             Exit Function
         End If
-        If ((Val(txt_SizeDep.Text) - Val(TextBoxSL.Text)) / 10) < 1 Then
+        If ((Val(txt_SizeRL.Text) - Val(TextBoxSW.Text)) / 10) < 1 Then
 
             MsgBox(My.Resources.裡面的寬度)
             Exit Function
@@ -247,7 +251,7 @@ Public Class G013格板襯底frm
         Y = 0
         B_Size = (Val(txt_SizeDep.Text) - Val(TextBoxSL.Text)) / 10
 
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Select Case labPrintUnit.Text
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)
@@ -266,7 +270,7 @@ Public Class G013格板襯底frm
         UseCommon_distance = 0
         ' All sizes here are in cm, because the text boxes are read as mm and divided by 10.
         Wid_size = SingModel_Wd * (Model_W) + Gap_W * ((Model_W) - 1)
-        Heig_size = singModel_Hd * (Model_H) + Gap_W * ((Model_H) - 1) - (UseCommon_distance * ((Model_H) - 1))
+        Heig_size = singModel_Hd * (Model_H) + Gap_H * ((Model_H) - 1) - (UseCommon_distance * ((Model_H) - 1))
         ' When the layout is taller than wide, width and height are swapped and TurnTo_Flage tells
         ' 開始繪製 to use the turned layout.
         If Heig_size > Wid_size Then
@@ -597,6 +601,7 @@ Public Class G013格板襯底frm
             For L = 1 To 15
 
                 modl = 計算A(Z, L, Pw_size, Ph_size, Lin1, Paper1)
+                If modl = 0 Then Exit For
                 ' A layout is kept only if its sheet, in the press's unit, lies within both the
                 ' press's maximum and minimum width and height.
                 If Pw_size <= Wd_size And Ph_size <= Hd_size And Pw_size >= Mw_size And Ph_size >= Mh_size Then
@@ -634,8 +639,8 @@ Public Class G013格板襯底frm
                             Totalmod = modl
                             ListBox1.Text = A1
                             TA1 = AreBlack
+                            size = I
                         End If
-                        size = I
 
                     ElseIf AreBlack < TA1 Then
 
@@ -650,6 +655,7 @@ Public Class G013格板襯底frm
 
                 End If
             Next
+            If modl = 0 Then Exit For
         Next
 
         ' If no layout fits, size stays 0 and index 0 is read, which is never filled, so the
@@ -706,7 +712,7 @@ Public Class G013格板襯底frm
 
     End Sub
 
-    Private Sub txtGrip_Size_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaper_Gap.TextChanged, txtGap_W.TextChanged
+    Private Sub txtGrip_Size_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaper_Gap.TextChanged, txtGap_W.TextChanged, txtGrip_Size.TextChanged, txtGap_H.TextChanged
         分析()
     End Sub
 
