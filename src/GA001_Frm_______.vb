@@ -868,10 +868,10 @@ aaa4:
 
         End If
         ' Width is one copy's three pieces times Model_W, plus the gaps between columns.
-        Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+        Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         ' Rows overlap by UseCommon_distance, the same step 拼版 uses between rows. Example: two
         ' rows of 30.402 with no gap give 60.804 - 0.402 = 60.402.
-        Heig_Size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Heig_Size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
         ' A block taller than it is wide turns the sheet: width and height swap, and TurnTo_Flage
         ' makes 開始繪製 use 拼版轉向. Example: Model_W 1 and Model_H 2 with the defaults give 60.402 >
         ' 57, so they swap.
@@ -1164,7 +1164,7 @@ aaa4:
         LineGO1(AX, AY, 40, 45, 0)
 
         LeftRadianaaa(AX(45), AY(45), R_Angle, 0, 2, 1)
-        LineGO1(AX, AY, 46, 47, 1)
+        LineGO1(AX, AY, 46, 47, 0)
 
         LeftRadianaaa(AX(47), AY(47), R_Angle, 0, 3, 1)
         LineGO1(AX, AY, 48, 51, 0)
