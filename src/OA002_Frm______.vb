@@ -25,6 +25,7 @@ Public Class OA002_Frm_物件裁切線
       Dim sXX, sYY, wx, wy As Single
       ' Position and size are read here, before the optional delete below, so the marks still
       ' follow the deleted box's bounds.
+      Draw.ActiveDocument.Unit = 4
       sXX = oShapeRange.LeftX
       sYY = oShapeRange.TopY
       wx = oShapeRange.SizeWidth
@@ -41,6 +42,11 @@ Public Class OA002_Frm_物件裁切線
       Dim Arr1(30) As Single
       Dim Arr2(30) As Single
 
+      If wx = 0 Or wy = 0 Then
+        MsgBox("請在DRAW內選取一個要製作裁切線的方塊。")
+        Exit Sub
+      End If
+
       '----刪除選取物件
       If ChkDelObj.Checked = True Then
         oShapeRange.Delete()
@@ -48,11 +54,6 @@ Public Class OA002_Frm_物件裁切線
 
       '單位
       Draw.Unit = 4
-
-      If wx = 0 Or wy = 0 Then
-        MsgBox("請在DRAW內選取一個要製作裁切線的方塊。")
-        Exit Sub
-      End If
 
       Dim cDoc
       cDoc = Draw.ActiveDocument
