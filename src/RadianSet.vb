@@ -346,9 +346,8 @@ Module 零件
         Dim px, py, ZZ, cz, X, Y, cx, cy, ex, ey As Single
 
 
-        tan45 = Math.Abs(Math.Tan(90) * (RadiusLong / 2)) '判斷角度切角半徑
+        tan45 = Math.Abs(Math.Tan(Math.PI / 4) * (RadiusLong / 2)) '判斷角度切角半徑
 
-        MsgBox(tan45, MsgBoxStyle.Question, RadiusLong / 2)
         If Direction = 0 Then
             X = RadiusLong
             Y = 0
@@ -403,6 +402,7 @@ Module 零件
                 px = cx + (RadiusLong - tan45)
                 py = cy
         End Select
+        If RL <> 0 Then ex = cx : ey = cy
 
         With crv.CreateSubPath(Rad_X1, Rad_Y1)
             .AppendCurveSegment2(cx, cy, px, py, ex, ey)
