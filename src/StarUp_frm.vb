@@ -492,8 +492,10 @@ Public Class StarUp_frm
                     ' exact text, in any language.
                     Case "印刷機台設定"
                         S001_Frm印刷機台設定.Show()
+                    Case Else
+                        Exit Sub
                 End Select
-                ' Runs for every ListBox6 text, whether or not a case above matched.
+                ' Runs for every ListBox6 text that matched a case above.
                 Me.Hide()
 
             Case My.Resources.盒型
