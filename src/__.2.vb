@@ -132,6 +132,7 @@ Public Class 書衣frm
                 .ActiveDocument.MasterPage.Layers(My.Resources.尺寸台紙).MoveAbove(Draw.ActiveDocument.MasterPage.Layers(My.Resources.製稿圖層))
                 .ActivePage.Layers(My.Resources.製稿圖層).Activate
             End With
+        End If
 
             ' Each rectangle reaches 0.3 past the outline. With pH = 22, the top is 22.3 and the
             ' bottom is -0.3.
@@ -140,25 +141,24 @@ Public Class 書衣frm
             xLine(2) = lookforX(9) : yLine(2) = lookforY(9) - 0.3
             xLine(3) = lookforX(11) - 0.3 : yLine(3) = yLine(2)
             xLine(4) = xLine(0) : yLine(4) = yLine(0)
-            LineGOB(xLine, yLine, 0, 4, 10, 10, 0, 0)
+            If CheckBox3.Checked Then LineGOB(xLine, yLine, 0, 4, 10, 10, 0, 0)
 
             xLine(5) = lookforX(2) : yLine(5) = lookforY(2) + 0.3
             xLine(6) = lookforX(3) : yLine(6) = yLine(5)
             xLine(7) = lookforX(8) : yLine(7) = lookforY(8) - 0.3
             xLine(8) = lookforX(9) : yLine(8) = yLine(7)
             xLine(9) = xLine(5) : yLine(9) = yLine(5)
-            LineGOB(xLine, yLine, 5, 9, 0, 10, 0, 0)
+            If CheckBox3.Checked Then LineGOB(xLine, yLine, 5, 9, 0, 10, 0, 0)
 
             xLine(10) = lookforX(3) : yLine(10) = lookforY(3) + 0.3
             xLine(11) = lookforX(5) + 0.3 : yLine(11) = yLine(10)
             xLine(12) = xLine(11) : yLine(12) = lookforY(6) - 0.3
             xLine(13) = lookforX(8) : yLine(13) = yLine(12)
             xLine(14) = xLine(10) : yLine(14) = yLine(10)
-            LineGOB(xLine, yLine, 10, 14, 10, 10, 0, 0)
-        End If
+            If CheckBox3.Checked Then LineGOB(xLine, yLine, 10, 14, 10, 10, 0, 0)
 
-        ' Several of these points come from xLine and yLine, which are filled only when CheckBox3
-        ' is checked. Otherwise they are still 0.
+        ' Several of these points come from xLine and yLine, which are filled whether or not
+        ' CheckBox3 is checked.
         If CheckBox1.Checked Then
             lr1 = doc1.Pages(1).CreateLayer(My.Resources.裁切線)
 
@@ -171,7 +171,7 @@ Public Class 書衣frm
             DrawLineArt(lookforX(4), lookforY(4) + 0.3, 3)
             DrawLineArt(xLine(11), yLine(10), 3)
             DrawLineArt(xLine(3), yLine(3), 0)
-            DrawLineArt(lookforX(10), lookforY(10), 0)
+            DrawLineArt(lookforX(10), lookforY(10) - 0.3, 0)
             DrawLineArt(xLine(2), yLine(2), 0)
             DrawLineArt(xLine(7), yLine(7), 0)
             DrawLineArt(lookforX(7), lookforY(7) - 0.3, 0)
@@ -196,7 +196,7 @@ Public Class 書衣frm
             SizelineH1(lookforY(0), lookforX(0), lookforY(7), pW + 2, 0, 0) '天地邊+裁切線+書脊
         End If
 
-        ' xLine(0) and xLine(11) are likewise 0 unless CheckBox3 is checked.
+        ' xLine(0) and xLine(11) are likewise filled whether or not CheckBox3 is checked.
         If CheckBox2.Checked Then '輔主導線 
             GuideLine(xLine(0), 1)
             GuideLine(lookforX(0), 1)
