@@ -47,22 +47,20 @@ Partial Public Class B016天地蓋盒frm
         If InitFlage = 0 Then Exit Function
         If RL = 0 Then
             SL = (Val(TextBox1.Text)) / 10
-            SW = Val(TextBox2.Text / 10)
+            SW = (Val(TextBox2.Text)) / 10
 
             SH = (Val(TextBox3.Text)) / 10
 
         Else
             SL = (Val(TextBox4.Text)) / 10
-            SW = Val(TextBox5.Text / 10)
+            SW = (Val(TextBox5.Text)) / 10
 
             SH = (Val(TextBox6.Text)) / 10
 
 
         End If
 
-        SH1 = SH - PaperSize * 2
-
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = (Val(txtPaper_Gap.Text)) / 10
         Dim Tmp As Single
         ' Grip_Size is kept in centimetres; an unrecognised unit label leaves the previous value.
         Select Case labPrintUnit.Text
@@ -98,6 +96,8 @@ Partial Public Class B016天地蓋盒frm
             PaperSize = (Val(TextBox8.Text)) / 10
             PaperSizeA = PaperSize
         End If
+
+        SH1 = SH - PaperSize * 2
 
         ' With CheckBox6 set and an entry above 5, the value becomes 2.5 board thicknesses (0.375
         ' for 0.15 board) instead of the typed one.
