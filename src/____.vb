@@ -14,7 +14,7 @@ Module mod_單位轉換
        台寸轉英吋 = RoundA(T * 1.19305, DecimalLocal, 0)
    End Function
    Public Function 英吋轉公分(ByVal T As Double, ByVal DecimalLocal As Integer) As Double
-       英吋轉公分 = RoundA(T * 2.545, DecimalLocal, 0)
+       英吋轉公分 = RoundA(T * 2.54, DecimalLocal, 0)
    End Function
    Public Function 英吋轉台寸(ByVal T As Double, ByVal DecimalLocal As Integer) As Double
        英吋轉台寸 = RoundA(T * 0.84, DecimalLocal, 0)
