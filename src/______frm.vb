@@ -92,9 +92,6 @@ Public Class 卷宗夾摺邊型frm
         Dim rbtn, GAP1 As Single
         Dim rrr, rrr1 As Single
         Dim pageW, pageH As Single
-        If GAP1 > (SW / 2) Then
-            GAP1 = SW / 2 - 0.1
-        End If
         rrr = 0.1
         rrr1 = 1.5
         '判斷是否有間隙
@@ -106,6 +103,9 @@ Public Class 卷宗夾摺邊型frm
         ' With TextBox4 = 5, rbtn is 0.5 and GAP1 is 0.4. With the gap unchecked GAP1 is -0.1, but
         ' it is then used only in the checked branches.
         GAP1 = rbtn - rrr
+        If GAP1 > (SW / 2) Then
+            GAP1 = SW / 2 - 0.1
+        End If
         If CheckBox8.Checked = False Then
             uRBtn = 0
         Else
