@@ -47,7 +47,7 @@ Public Class 系統設定frm
         KnifeM = Val(Knife_Mbox.Text)
         KnifeY = Val(Knife_Ybox.Text)
         KnifeK = Val(Knife_Kbox.Text)
-        KnifeWidth = Val(Knife_LineWidth.Text)
+        KnifeWidth = Knife_LineWidth.Value
 
         ' The shared values are set before My.Settings, so drawing later in this session uses
         ' them; My.Settings carries them to later sessions.
@@ -61,7 +61,7 @@ Public Class 系統設定frm
         KlineM = Val(KLine_Mbox.Text)
         KlineY = Val(KLine_Ybox.Text)
         KlineK = Val(KLine_Kbox.Text)
-        KlineWidth = Val(Line_LineWidth.Text)
+        KlineWidth = Line_LineWidth.Value
 
         My.Settings.KLine_C = KlineC
         My.Settings.KLine_M = KlineM
