@@ -25,7 +25,7 @@ Partial Module mainModule
 
 
 
-        ShapeDimText = Draw.Dimension.TextShape.SetPosition(x + xp2 / 2, y - 1)
+        ShapeDimText = Draw.Dimension.TextShape.SetPosition((x + xp2) / 2, y - 1)
 
     End Sub
 
