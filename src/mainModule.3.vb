@@ -23,7 +23,7 @@ Partial Module mainModule
             lDim = Draw.ActiveLayer.CreateLinearDimension(cdrDimensionVertical, sh1, Sh2, True, TxtX, TxtY, cdrDimensionStyleDecimal, Units:=cdrDimensionUnitCentimeters, Placement:=cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=Arr, TextFont:="Arial", TextSize:=12)     '顏色 會有 二個  參數  所以 多一個 是 輪廓  設定
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
