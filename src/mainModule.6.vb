@@ -125,13 +125,13 @@ Partial Module mainModule
                 PX(1) = PX(0) + P_dh * 2 : PY(1) = PY(0) + P_dh * 2
 
                 PX(2) = PX(0) + Bmp_tph : PY(2) = PY(1) - (Bmp_w - Bmp_k)
-                PX(3) = PX(2) + Bmp_h : PY(3) = PY(2) - (Bmp_w - Bmp_k)
+                PX(3) = PX(2) + Bmp_h : PY(3) = PY(2) - (Bmp_h + Bmp_k)
 
                 PX(7) = PX(0) : PY(7) = PY(0) - (TonW - P_dh * 2)
                 PX(6) = PX(1) : PY(6) = PY(7) - P_dh * 2
 
                 PX(5) = PX(2) : PY(5) = PY(6) + (Bmp_w - Bmp_k)
-                PX(4) = PX(3) : PY(4) = PY(5) + Bmp_h
+                PX(4) = PX(3) : PY(4) = PY(5) + (Bmp_h + Bmp_k)
                 Call LineGO1(PX, PY, 0, 2, 0)
                 Kx(0) = PX(3) + (PY(3) - PY(2)) / 3    '控制點0
                 Ky(0) = PY(3) + (PX(3) - PX(2)) / 3
