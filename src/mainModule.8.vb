@@ -128,7 +128,7 @@ Partial Module mainModule
         ' millimetres, not W and H. SL 12.5 shows as 125.
         Call UsersName(0, 0, SL * 10 & " X " & SW * 10 & " X " & SH * 10 & "mm")
     End Sub
-    Sub 開新檔案(ByVal lr1, ByVal doc1)
+    Sub 開新檔案(ByRef lr1, ByRef doc1)
         Draw.Unit = cdrUnit.cdrCentimeter
         doc1 = Draw.CreateDocument
         doc1.Unit = cdrUnit.cdrCentimeter
@@ -266,7 +266,7 @@ Partial Module mainModule
         Else
             PX(1) = x : PY(1) = y
             PX(2) = PX(1) : PY(2) = PY(1) - HP
-            PX(3) = PX(2) + W : PY(3) = PY(1) - P
+            PX(3) = PX(2) + W : PY(3) = PY(2) - P
         End If
         ' The straight outer edge is L - 2P - 2HP long. With L 10, W 1.5 and A_Size 0.2 that gives
         ' P 0.5, HP 0.1 and an edge of 8.8.
