@@ -39,7 +39,7 @@ Partial Module mainModule
 
         LineGO1(PointX, PointY, 3, 4, 0)
 
-        LeftRadianNew(PointX(6), PointY(6), LenC, LenC - LR, 4, 1)
+        LeftRadianNew(PointX(6), PointY(6), LenC, LR, 4, 1)
         LineGO1(PointX, PointY, 5, 6, 0)
     End Sub
     Public Sub SizelineW1(ByVal x1 As Double, ByVal Y As Double, ByVal x2 As Double, ByVal TxtX As Single, Optional ByVal Txty As Single = 0)
