@@ -229,12 +229,16 @@ Partial Module mainModule
         '
         PX(3) = x1 + LenC - d2
         PY(3) = y1 - LenJ
+        LineGO1(PX, PY, 1, 3, 0)
         x4 = x1 + LenC - d2
         y4 = y1 - LenJ
         x5 = x1 + LenC - c
         y5 = y1 - LenJ
         dx = x1 + LenC
         dy = y1 - lWidth - (LenJ - lWidth) / 2
+        With crv.CreateSubPath(x4, y4)
+            .AppendCurveSegment2(dx, dy, x5, y5, dx, dy)
+        End With
         '//辐紧斜线
         PX(4) = x1 + LenC
         PY(4) = y1 - lWidth - (LenJ - lWidth) / 2
@@ -252,6 +256,7 @@ Partial Module mainModule
         PY(9) = y1 - LenJ
         PX(10) = x2
         PY(10) = y1
+        LineGO1(PX, PY, 4, 10, 0)
 
         PX(11) = x2 - lWidth
         PY(11) = y1 - lWidth
