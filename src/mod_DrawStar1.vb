@@ -275,7 +275,6 @@ Module mod_DrawStar1
                 Sx(4) = bx4 : Sy(4) = by4
                 LineGO1(Sx, Sy, 3, 4, DsLeft)
             Case 2
-                MsgBox("aDFAF")
                 'Right Up
                 'line1
                 XP = XX - ((b - ply - CX1))
@@ -301,6 +300,9 @@ Module mod_DrawStar1
                 by4 = Yy - SW - UpCover + ply * 2
                 bx5 = XX - ((b - ply - CX1))
                 by5 = Yy - SW - UpCover + CX1 + ply * 2
+                Sx(6) = bx4 : Sy(6) = by4
+                Sx(7) = bx5 : Sy(7) = by5
+                LineGO(Sx, Sy, 6, 7, DsLeft)
         End Select
     End Sub
     '-----[四周單邊距]----
