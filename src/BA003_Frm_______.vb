@@ -138,7 +138,7 @@ Public Class BA003_Frm_上掀式展示盒
         If InitFlage = False Then Exit Function
         Model_W = Model_W1
         Model_H = Model_H1
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Dim TempSize As Single
         Dim PaperCount As Double
         Select Case bLabPrintUnit

@@ -190,9 +190,7 @@ Public Class BA004_Frm_上掀式襯底盒
         hhHeight = Val(Txt_SizeInHeight.Text) / 10
 
         Ply = Val(TxtUserDefPaperDep.Text) / 10
-        ' Unlike Val on the other fields, CDbl raises an exception on empty or non-numeric text.
-        ' 開始繪製 catches it and shows a message.
-        Paper_Gap = CDbl(txtPaper_Gap.Text) / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
 
         Model_W = Model_W1
         Model_H = Model_H1

@@ -140,7 +140,7 @@ Public Class BA007_Frm_一體成型手提盒型二
         SH = Val(Me.txt_SizeHieght.Text) / 10
         SW = Val(Me.txt_SizeDep.Text) / 10
         SL = Val(Me.txt_SizeRL.Text) / 10
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         ' Grip size is converted to cm from the print unit. An unmatched unit keeps the previous
         ' value.
         Select Case bLabPrintUnit

@@ -460,9 +460,7 @@ Public Class BA009_Frm_斜蓋盒
         SL = Val(txt_SizeRL.Text) / 10
         SW = Val(txt_SizeDep.Text) / 10
         SH = Val(txt_SizeHieght.Text) / 10
-        ' CDbl throws on a blank or non-numeric field, unlike Val, which reads it as 0. 開始繪製
-        ' catches this and shows the message.
-        Paper_Gap = CDbl(txtPaper_Gap.Text) / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text)

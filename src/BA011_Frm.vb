@@ -130,9 +130,7 @@ Public Class BA011_Frm_裝瓶盒
         SH = Val(txt_SizeDep.Text) / 10     '高
         SR = Val(txt_Size2Side.Text) / 10   '圓孔直徑
         InsDep = Val(Txt_SizeInHeight.Text) / 10 '挿舌深度
-        ' Unlike the Val calls around it, this converts the text directly, so non-numeric text
-        ' raises an exception instead of reading as 0.
-        Paper_Gap = Me.txtPaper_Gap.Text / 10
+        Paper_Gap = Val(Me.txtPaper_Gap.Text) / 10
         '----咬口 
         Dim usersMeasureUnit As String = bLabPrintUnit
         ' If the unit matches none of the cases, Grip_Size keeps its previous value.

@@ -304,7 +304,7 @@ Public Class BA014_Frm_吊掛盒
         SH = Val(txt_SizeDep.Text) / 10
         SW = Val(txt_SizeRL.Text) / 10
         SL = Val(txt_SizeHieght.Text) / 10
-        Paper_Gap = CType(txtPaper_Gap.Text, Double) / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         Select Case bLabPrintUnit
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text) ' 紙咬

@@ -385,9 +385,7 @@ Public Class BA018_Frm_方型中折盒
         SW = (Val(txt_SizeRL.Text) / 10)
         SH = (Val(txt_SizeDep.Text) / 10)
         TunkoW = (Val(TxtTonHd.Text) / 10) : TunkoH = (Val(TxtTonWd.Text) / 10)
-        ' CDbl throws on blank or non-numeric text, unlike the Val calls around it; the exception
-        ' reaches the caller.
-        Paper_Gap = (CDbl(txtPaper_Gap.Text) / 10) : Grip_Size = (Val(txtGrip_Size.Text) / 10)
+        Paper_Gap = (Val(txtPaper_Gap.Text) / 10) : Grip_Size = (Val(txtGrip_Size.Text) / 10)
         Gap_W = Val(txtGap_W.Text) / 10 : Gap_H = Val(txtGap_H.Text) / 10
         AppraiseNumber = Val(txtAppraiseNumber.Text)
         Model_W = Model_W1

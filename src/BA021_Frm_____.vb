@@ -459,7 +459,7 @@ inSVsto:
         ' mm and divided by 10 to get cm, so 100 becomes 10.
         SH = (Val(txt_SizeRL.Text) / 10)
         SL = Val(Me.txt_SizeDep.Text) / 10
-        Paper_Gap = Me.txtPaper_Gap.Text / 10
+        Paper_Gap = Val(Me.txtPaper_Gap.Text) / 10
         ' A unit that matches none of these cases leaves Grip_Size at its previous value.
         Select Case bLabPrintUnit
             Case My.Resources.Resources.公分

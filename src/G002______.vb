@@ -325,9 +325,7 @@ Partial Public Class G002左右支架型二frm
         Model_H = Val(labModel_H.Text)
         Model_W = Val(labModel_W.Text)
 
-        ' Unlike the Val lines, this converts the text directly, so text that is not a number
-        ' raises an error, which the Try in 開始繪製 reports.
-        Paper_Gap = txtPaper_Gap.Text / 10        '紙間隙
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10        '紙間隙
 
         Select Case labPrintUnit.Text
             Case My.Resources.公分

@@ -182,7 +182,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
         SH = Val(TextBox7.Text) / 10     '高度
 
 
-        Paper_Gap = txtPaper_Gap.Text / 10        '四邊留白
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10        '四邊留白
         Select Case labPrintUnit.Text
             Case My.Resources.公分
                 Grip_Size = Val(txtGrip_Size.Text) '咬紙度

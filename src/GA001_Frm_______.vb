@@ -820,9 +820,7 @@ aaa4:
         Model_W = Model_W1
         Model_H = Model_H1
 
-        ' This uses plain conversion rather than Val. An empty or non-numeric box throws
-        ' InvalidCastException here, which 開始繪製 reports through its MsgBox.
-        Paper_Gap = (Me.txtPaper_Gap.Text) / 10
+        Paper_Gap = Val(Me.txtPaper_Gap.Text) / 10
 
         Select Case bLabPrintUnit
             Case My.Resources.公分

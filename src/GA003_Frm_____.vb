@@ -378,7 +378,7 @@ Public Class GA003_Frm_隔板襯底
         B_Size = (Val(txt_SizeDep.Text) - Val(TextBoxSL.Text)) / 10
         Model_W = CInt(Model_W1)
         Model_H = CInt(Model_H1)
-        Paper_Gap = txtPaper_Gap.Text / 10
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10
         ' For a unit matching none of these cases, Grip_Size keeps its previous value, which is 0
         ' on first use.
         Select Case bLabPrintUnit  '公式    '離紙張邊緣再留 Grip_Size

@@ -160,7 +160,7 @@ Public Class BA002_Frm_插底糊底盒
         Model_W = CType(Model_W1, Integer)
         Model_H = CType(Model_H1, Integer)
         '-------------------------------------------------------------------
-        Paper_Gap = (txtPaper_Gap.Text) / 10 '台紙與作品間的距離
+        Paper_Gap = Val(txtPaper_Gap.Text) / 10 '台紙與作品間的距離
         ' The grip margin is typed in the current print unit and converted to centimetres. Any
         ' other unit leaves Grip_Size at its value from the previous call.
         Select Case bLabPrintUnit

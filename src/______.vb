@@ -111,8 +111,7 @@ Public Class BA015_Frm_上掀式黏貼盒1
         ' Because Fh equals Eh, every (Eh - Fh) step in the outline is zero. Points 5, 15 and 19
         ' therefore coincide with 4, 14 and 18.
         Prof_Fh = Prof_Eh
-        ' CDbl throws on an empty or non-numeric field, where Val would give 0.
-        Paper_Gap = CDbl(Me.txtPaper_Gap.Text) / 10
+        Paper_Gap = Val(Me.txtPaper_Gap.Text) / 10
         '加上咬牙
         Select Case bLabPrintUnit
             Case My.Resources.公分
