@@ -377,10 +377,10 @@ Public Class BA001_Frm_雙蓋盒
             End Select
 
             Dim AA1 As Double
-            ' Sheets needed are the target quantity divided by the copies per sheet, rounded to
-            ' one decimal, then rounded up to a whole sheet if any tenth is left. For example 1000
-            ' / 6 gives 166.7, then 167. Model_W and Model_H must both be at least 1 here.
-            AA1 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets needed are the target quantity divided by the copies per sheet, rounded up to
+            ' a whole sheet if any remainder is left. For example 1000 / 6 gives 166.67, then 167.
+            ' Model_W and Model_H must both be at least 1 here.
+            AA1 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
 
             If (AA1 * 10) Mod 10 <> 0 Then
                 AA1 = (AA1 - ((AA1 * 10) Mod 10) / 10) + 1

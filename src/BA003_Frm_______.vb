@@ -280,10 +280,9 @@ Public Class BA003_Frm_上掀式展示盒
                     pmw = 公分轉台寸(wid_size, 3)
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
-            ' Sheets needed equals pieces divided by models per sheet, rounded to one decimal. Any
-            ' non-zero tenth then rounds up to a whole sheet, for example 1000 / 3 = 333.3 becomes
-            ' 334.
-            PaperCount = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets needed equals pieces divided by models per sheet, rounded up to a whole sheet,
+            ' for example 1000 / 3 = 333.3 becomes 334.
+            PaperCount = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If PaperCount * 10 Mod 10 <> 0 Then PaperCount = PaperCount - (PaperCount * 10 Mod 10) / 10 + 1
             ' Splits the sheet count into units of 500. For 1234 sheets this gives 234 in LabPaper
             ' and 2 in labLin.

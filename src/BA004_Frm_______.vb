@@ -350,9 +350,9 @@ Public Class BA004_Frm_上掀式襯底盒
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
 
-            ' Sheets per order are rounded to one decimal, then any fraction rounds up to a whole
-            ' sheet. For 1000 boxes at 6 per sheet, 166.7 becomes 167.
-            Dim App As Double = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets per order: any fraction rounds up to a whole sheet. For 1000 boxes at 6 per
+            ' sheet, 166.7 becomes 167.
+            Dim App As Double = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If App * 10 Mod 10 <> 0 Then App = App - (App * 10 Mod 10) / 10 + 1
             ' Sheets are split into whole reams of 500 and the remainder. 1234 gives 2 reams and
             ' 234 sheets, and exactly 500 gives 1 ream and 0 sheets.

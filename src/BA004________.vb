@@ -712,9 +712,9 @@ Public Class BA008_Frm_塑膠提把手提盒
                     pmh = 公分轉台寸(Heig_Size, 3)
             End Select
             Dim iLin As Double
-            ' Sheets needed = order quantity / copies per sheet, kept to one decimal and then
-            ' rounded up. Example: 1000/6 = 166.7, which becomes 167.
-            iLin = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets needed = order quantity / copies per sheet, rounded up. Example: 1000/6 =
+            ' 166.7, which becomes 167.
+            iLin = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If iLin * 10 Mod 10 <> 0 Then
                 iLin = iLin - (iLin * 10 Mod 10) / 10 + 1
             End If

@@ -334,10 +334,9 @@ Class BA005_Frm_上掀盒母子扣
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
             Dim Tm As Double
-            ' Sheets needed are first rounded to one decimal and then raised to a whole sheet.
-            ' Example: 1000 boxes at 3 per sheet gives 333.3, then 334. A remainder under 0.05
-            ' sheet is lost by the first rounding.
-            Tm = Val(Format((AppraiseNumber / CDbl(Model_W * Model_H)), "#######.#"))
+            ' Sheets needed are raised to a whole sheet. Example: 1000 boxes at 3 per sheet gives
+            ' 333.3, then 334.
+            Tm = Math.Ceiling((AppraiseNumber / CDbl(Model_W * Model_H)))
             If (Tm * 10) Mod 10 <> 0 Then Tm = Tm - ((Tm * 10) Mod 10) / 10 + 1
             ' Counts are split into reams of 500 sheets plus loose sheets. Example: 1234 sheets
             ' gives 2 reams and 234 sheets.

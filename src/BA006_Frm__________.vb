@@ -780,7 +780,7 @@ Public Class BA006_Frm_一體成型手提盒型一
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
             '==============================
-            AppraiseNum = Val(Format((AppraiseNumber / (Model_W * Model_H)), "#######.#"))
+            AppraiseNum = Math.Ceiling((AppraiseNumber / (Model_W * Model_H)))
             If ((AppraiseNum * 10) Mod 10 = 0) = False Then
                 AppraiseNum = AppraiseNum - ((AppraiseNum * 10) Mod 10) / 10 + 1
             End If

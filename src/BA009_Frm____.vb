@@ -623,8 +623,8 @@ Public Class BA009_Frm_斜蓋盒
                     pmh = 公分轉台寸(Heig_Size, 3)
             End Select
 
-            Dim tmp As Double = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
-            ' Rounds the sheet count up to a whole sheet, e.g. 1000 pieces at 3 per sheet gives
+            Dim tmp As Double = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
+            ' The sheet count is rounded up to a whole sheet, e.g. 1000 pieces at 3 per sheet gives
             ' 333.3, then 334.
             If tmp * 10 Mod 10 <> 0 Then tmp = tmp - (tmp * 10 Mod 10) / 10 + 1
             ' Sheets are split into units of 500 plus a remainder, e.g. 1200 sheets show 200 here

@@ -254,9 +254,9 @@ Public Class BA011_Frm_裝瓶盒
                 Case Else : pmw = 公分轉台寸(Wid_Size, 3) : pmh = 公分轉台寸(Heig_size, 3)
             End Select
             Dim AR1 As Double
-            ' Sheets = quantity / boxes per sheet, kept to one decimal. Any non-zero tenth rounds
-            ' up: 1000/3 = 333.3 becomes 333.3-0.3+1 = 334.
-            AR1 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets = quantity / boxes per sheet. Any remainder rounds up: 1000/3 = 333.3 becomes
+            ' 334.
+            AR1 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If (AR1 * 10) Mod 10 <> 0 Then '算印數的尾數無條件進入 1 
                 AR1 = AR1 - ((AR1 * 10) Mod 10) / 10 + 1
             End If

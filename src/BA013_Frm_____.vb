@@ -251,10 +251,9 @@ Public Class BA013_Frm_開窗蓋盒
             End Select
 
             Dim pp As Double
-            ' Sheets needed are the order quantity over copies per sheet, formatted to one decimal
-            ' and raised to the next whole sheet when a tenth remains. For example, 1000 over 2 x
-            ' 3 gives 166.7, then 167.
-            pp = CDbl(Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#")))
+            ' Sheets needed are the order quantity over copies per sheet, raised to the next whole
+            ' sheet when anything remains. For example, 1000 over 2 x 3 gives 166.7, then 167.
+            pp = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If pp * 10 Mod 10 <> 0 Then
                 pp = pp - (pp * 10 Mod 10) / 10 + 1
             End If

@@ -489,9 +489,9 @@ Public Class BA014_Frm_吊掛盒
                 Case Else
                     pmw = 公分轉台寸(Wid_Size, 3) : pmh = 公分轉台寸(Heig_Size, 3)
             End Select
-            ' Sheets needed, rounded to one decimal, then any tenth rounds up to a whole sheet.
-            ' Example: 1000 boxes at 6 per sheet gives 166.7, which becomes 167.
-            LIN0 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets needed: any fraction rounds up to a whole sheet. Example: 1000 boxes at 6 per
+            ' sheet gives 166.7, which becomes 167.
+            LIN0 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If (LIN0 * 10) Mod 10 <> 0 Then
                 LIN0 = LIN0 - (((LIN0 * 10) Mod 10) / 10) + 1
             End If

@@ -484,9 +484,9 @@ Public Class BA018_Frm_方型中折盒
                     pmw = 公分轉台寸(wid_size, 3)
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
-            ' Boxes per sheet is rounded to one decimal and any tenth then rounds up to a whole
-            ' sheet, e.g. 10000 / 12 = 833.3 becomes 834 sheets.
-            Dim YY As Double = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Any fraction of a sheet rounds up to a whole sheet, e.g. 10000 / 12 = 833.3 becomes
+            ' 834 sheets.
+            Dim YY As Double = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If (YY * 10) Mod 10 <> 0 Then
                 YY = YY - ((YY * 10) Mod 10) / 10 + 1
             End If

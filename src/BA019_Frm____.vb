@@ -446,9 +446,9 @@ Public Class BA019_Frm_三角盒
                     pmw = 公分轉台寸(wid_size, 3)
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
-            ' Copies needed are divided by copies per sheet and rounded to one decimal. Any
-            ' fraction then goes up to the next whole sheet: 1000 / 6 = 166.7 becomes 167.
-            tmpchar = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Copies needed are divided by copies per sheet. Any fraction goes up to the next
+            ' whole sheet: 1000 / 6 = 166.7 becomes 167.
+            tmpchar = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If tmpchar * 10 Mod 10 <> 0 Then
                 tmpchar = tmpchar - (tmpchar * 10 Mod 10) / 10 + 1
             End If

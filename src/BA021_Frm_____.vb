@@ -627,10 +627,9 @@ inSVsto:
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
             Dim tv As Double = 0
-            ' Sheets are boxes divided by boxes per layout, kept to one decimal and then rounded
-            ' up. For example, 1000 boxes on a 3 x 2 layout give 166.67, which shows as 166.7 and
-            ' becomes 167.
-            tv = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets are boxes divided by boxes per layout, rounded up. For example, 1000 boxes on
+            ' a 3 x 2 layout give 166.67, which becomes 167.
+            tv = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If tv * 10 Mod 10 <> 0 Then
                 tv = (tv - (((tv * 10) Mod 10) / 10)) + 1
             End If

@@ -593,10 +593,10 @@ abc:
           pmh = 公分轉台寸(Heig_Size, 3)
       End Select
       Dim hotLin1 As Double
-      hotLin1 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+      hotLin1 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
       If hotLin1 * 10 Mod 10 <> 0 Then
-        ' Any tenths digit rounds up to the next whole sheet. For example, 1000 boxes at 3 up
-        ' formats to 333.3 and becomes 334.
+        ' Any fraction rounds up to the next whole sheet. For example, 1000 boxes at 3 up give
+        ' 333.3, which becomes 334.
         hotLin1 = ((hotLin1) - (((hotLin1) * 10) Mod 10) / 10) + 1
       End If
       ' The count is split into 500-sheet reams plus leftover sheets. For example, 1234 becomes 2

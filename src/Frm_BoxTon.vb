@@ -1134,12 +1134,10 @@ Public Class BA012_Frm_立體摺邊盒
             End Select
 
             Dim sheetCount As Double
-            ' Model_W * Model_H must be non-zero here. The quotient is cut to one decimal before
-            ' it is rounded up.
-            sheetCount = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
-            ' Any tenth left over rounds up to a whole sheet. For example, 1000 copies at 12 per
-            ' sheet give 83.3, then 84. A remainder under 0.05 sheet disappears in the formatting:
-            ' 1001 / 1000 gives 1.
+            ' Model_W * Model_H must be non-zero here.
+            sheetCount = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
+            ' Any fraction left over rounds up to a whole sheet. For example, 1000 copies at 12 per
+            ' sheet give 83.3, then 84.
             If (sheetCount * 10) Mod 10 <> 0 Then
                 sheetCount = sheetCount - ((sheetCount * 10) Mod 10) / 10 + 1
             End If

@@ -121,8 +121,8 @@ Namespace DrawMarker
                         pmw = 公分轉台寸(Wid_Size, 3)
                         pmh = 公分轉台寸(Heig_Size, 3)
                 End Select
-                '將每版數量除上模具列數與行數 得到理論值 取小數點[第二位+1] 再將除數取小數點[第一位]無條件捨去 得到刀數
-                PaperHeigSize = Val(Format((AppraiseNumber / (Model_W * Model_H)), "#######.#"))
+                '將每版數量除上模具列數與行數 得到理論值 有餘數即無條件進位 得到刀數
+                PaperHeigSize = Math.Ceiling((AppraiseNumber / (Model_W * Model_H)))
 
                 If (PaperHeigSize * 10) Mod 10 <> 0 Then
                     PaperHeigSize = PaperHeigSize - ((PaperHeigSize * 10) Mod 10) / 10 + 1

@@ -276,9 +276,8 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
 
         '---------計算印數
         Dim DblpaperNum1 As Double
-        ' The sheets needed are rounded to one decimal, then rounded up when that decimal is not
-        ' zero. For example, 166.7 becomes 167.
-        DblpaperNum1 = Val(Format((AppraiseNumber) / (Model_W * Model_H), "#######.#"))
+        ' The sheets needed are rounded up to a whole sheet. For example, 166.7 becomes 167.
+        DblpaperNum1 = Math.Ceiling((AppraiseNumber) / (Model_W * Model_H))
         If DblpaperNum1 * 10 Mod 10 <> 0 Then
             DblpaperNum1 = DblpaperNum1 - ((DblpaperNum1 * 10 Mod 10) / 10) + 1
         End If

@@ -313,9 +313,9 @@ Public Class G013格板襯底frm
         End Select
 
         Dim aLin As Double
-        ' Copies per sheet are rounded up to a whole sheet from one decimal. For example, 1000 / 3
-        ' = 333.3 becomes 334.
-        aLin = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+        ' Copies per sheet are rounded up to a whole sheet. For example, 1000 / 3 = 333.3 becomes
+        ' 334.
+        aLin = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
         If aLin * 10 Mod 10 <> 0 Then
             aLin = aLin - (((aLin) * 10) Mod 10) / 10 + 1
         End If

@@ -917,10 +917,9 @@ aaa4:
                     pmh = 公分轉台寸(Heig_Size, 3)
             End Select
 
-            ' Sheets to order are the copies wanted divided by copies per sheet, formatted to one
-            ' decimal. A non-zero decimal raises this to the next whole sheet. Example: 1000
-            ' copies at 3 per sheet → 333.3 → 334.
-            XM = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets to order are the copies wanted divided by copies per sheet, raised to the next
+            ' whole sheet. Example: 1000 copies at 3 per sheet → 333.3 → 334.
+            XM = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If XM * 10 Mod 10 Then XM = XM - (XM * 10 Mod 10) / 10 + 1
             ' Splits the sheet count into whole lots of 500 (labLin) and leftover sheets
             ' (LabPaper): 1234 → 2 and 234. Below 500 the lot count is 0.

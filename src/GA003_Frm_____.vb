@@ -442,10 +442,9 @@ Public Class GA003_Frm_隔板襯底
 
 
             Dim Dividend As Double  '被除數
-            Dividend = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
-            ' Dividend is the sheets needed, rounded up from one decimal place. Example: 1234
-            ' pieces on a 2 x 2 layout give 308.5, which becomes 309. A quotient that formats to
-            ' .0, such as 100.04, is not rounded up.
+            Dividend = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
+            ' Dividend is the sheets needed, rounded up. Example: 1234 pieces on a 2 x 2 layout
+            ' give 308.5, which becomes 309.
             If Dividend * 10 Mod 10 <> 0 Then Dividend = Dividend - ((Dividend * 10) Mod 10) / 10 + 1
             ' Sheets split into blocks of 500 plus a remainder. 501 sheets give LabPaper 1 and
             ' labLin 1, and exactly 500 give LabPaper 0 and labLin 1.

@@ -187,10 +187,9 @@ Partial Public Class B016天地蓋盒frm
 
         Dim Value As Double
 
-        Value = Val(Format$(AppraiseNumber / (Model_W * Model_H), "#######.#"))
-        ' Any fraction left after the one-decimal format lifts the count to the next whole sheet:
-        ' 1000 pieces at 6 per sheet gives 166.7, then 167. A fraction under 0.05 is dropped by
-        ' the format and is not rounded up.
+        Value = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
+        ' Any fraction lifts the count to the next whole sheet: 1000 pieces at 6 per sheet gives
+        ' 166.7, then 167.
         If Value * 10 Mod 10 Then Value = Value - (Value * 10 Mod 10) / 10 + 1
 
         ' Sheets are split into full reams of 500 and a remainder: 1167 sheets shows 167 here and

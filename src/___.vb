@@ -334,11 +334,10 @@ Public Class BA002_Frm_插底糊底盒
                     pmh = 公分轉台寸(Heig_Size, 3)
             End Select
             Dim tmpRenewal As Double
-            ' Sheets for the order: the quotient is first rounded to one decimal, then any nonzero
-            ' tenth is rounded up to a whole sheet. 1000 pieces on 3 x 2 up is 166.67, formatted
-            ' 166.7, giving 167. A quotient such as 123.04 formats to 123.0 and stays 123. Model_W
-            ' * Model_H must not be zero here.
-            tmpRenewal = Val(Format(AppraiseNumber / ((Model_W * Model_H)), "#######.#"))
+            ' Sheets for the order: any fraction of the quotient is rounded up to a whole sheet.
+            ' 1000 pieces on 3 x 2 up is 166.67, giving 167. Model_W * Model_H must not be zero
+            ' here.
+            tmpRenewal = Math.Ceiling(AppraiseNumber / ((Model_W * Model_H)))
             If (tmpRenewal * 10) Mod 10 <> 0 Then
                 tmpRenewal = tmpRenewal - ((tmpRenewal * 10) Mod 10) / 10 + 1
             End If

@@ -232,13 +232,10 @@ Public Class BA015_Frm_上掀式黏貼盒1
                     pmh = 公分轉台寸(heig_size, 3)
             End Select
             Dim X As Double
-            ' Only the first decimal of sheets = boxes / boxes per sheet is kept. For example,
-            ' 1000 boxes at 6 per sheet gives 166.7.
-            X = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets = boxes / boxes per sheet, and any fraction rounds up to the next whole sheet.
+            ' For example, 1000 boxes at 6 per sheet gives 166.7, which becomes 167.
+            X = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
 
-            ' A non-zero tenth rounds up to the next whole sheet, so 166.7 becomes 167. A quotient
-            ' less than 0.05 above a whole number has already been cut to that number by the
-            ' format.
             If (X * 10) Mod 10 <> 0 Then
 
                 X = X - ((X * 10) Mod 10) / 10 + 1

@@ -203,7 +203,7 @@ Public Class 手提袋frm
             End Select
             ' Sheets needed, rounded up, split into 500-sheet lots (labLin) and the rest (LabPaper).
             Dim m_temper As Double
-            m_temper = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            m_temper = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If m_temper * 10 Mod 10 <> 0 Then
                 m_temper = (m_temper - ((m_temper * 10) Mod 10) / 10) + 1
             End If
