@@ -278,9 +278,9 @@ Partial Public Class B016天地蓋盒frm
         ' For example, SH = 2.5, SH1 = 2.2 and InsertSize = 1 give 5.7 × 2 + SW 6 = 17.4.
         SingModel_Wd = ((SH + SH1 + InsertSize) * 2) + SW
         singModel_Hd = ((SH + SH1 + InsertSize) * 2) + SL
-        Wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+        Wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
         ' UseCommon_distance is 0, so no shared edge between rows is subtracted.
-        Heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
+        Heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
         ' The sheet is always stored with its longer side as Wid_size, and TurnTo_Flage records
         ' whether the two were swapped.
         If Heig_size > Wid_size Then

@@ -431,8 +431,8 @@ Partial Public Class B016天地蓋盒frm
         singModel_Hd = (SH + SH + B_Size + hem + InsertSize) * 2 + SL
 
         '拼板後的尺寸大小設定
-        Wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         '範例盒原格式轉A4紙張格式
         If Heig_size > Wid_size Then

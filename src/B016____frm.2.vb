@@ -308,7 +308,7 @@ Partial Public Class B016天地蓋盒frm
             If H_i = 1 Then
                 Step_W = 0
             Else
-                Step_W = Step_W + SingModel_Wd + Gap_H
+                Step_W = Step_W + SingModel_Wd + Gap_W
             End If
 
             If H_i = 1 Then
@@ -323,14 +323,14 @@ Partial Public Class B016天地蓋盒frm
                     Else
                         s1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                         s1.Name = "Dstr_BoxGroup" & H_i
-                        Step_H = Step_H + singModel_Hd + Gap_W
+                        Step_H = Step_H + singModel_Hd + Gap_H
                         s1.Move(Step_H, Step_W)   '移動到特定位置
                     End If
                 Else
                     s1 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     s1.Name = "Dstr_BoxGroup" & H_i
                     If W_j > 1 Then
-                        Step_H = Step_H + singModel_Hd + Gap_W
+                        Step_H = Step_H + singModel_Hd + Gap_H
                     End If
                     s1.Move(Step_H, Step_W)   '移動到特定位置
                 End If

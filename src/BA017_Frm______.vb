@@ -609,23 +609,23 @@ Public Class BA017_Frm_吊掛斜邊盒
             UseCommon_distance = SH - InsertSize + 1 + Gap_H
             SingModel_Wd = (SW + SH) * 2 + InsertSize
             singModel_Hd = TomSize + SL + SH + SH + 0.5
-            wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+            wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
             ' Tuck and glued copies nest in pairs with one overlap per pair: Model_H = 3 gives 1
             ' overlap, Model_H = 4 gives 2. 拼版 applies the same rule.
-            heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)
+            heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)
         ElseIf RadioButton8.Checked = True Then
             UseCommon_distance = SH - InsertSize - Gap_H
             SingModel_Wd = (SW + SH) * 2 + InsertSize
             singModel_Hd = InsertSize + SH + SL + SH + SH
-            wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+            wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
             ' Lid copies overlap at every joint, so Model_H rows give Model_H − 1 overlaps.
-            heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - 1))
+            heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - 1))
         Else
             UseCommon_distance = SH - InsertSize + 0.5 + Gap_H
             SingModel_Wd = (SW + SH) * 2 + InsertSize
             singModel_Hd = TomSize + SL + SH + SH + 0.5
-            wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
-            heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)
+            wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
+            heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * ((Model_H - Model_H Mod 2) / 2)
 
         End If
         ' Keeps the sheet wider than tall. The swap happens before the paper gap and grip are

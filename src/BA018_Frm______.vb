@@ -166,9 +166,9 @@ Public Class BA018_Frm_方型中折盒
                         ponitX -= TunkoH - (PLY / 2)
                     End If
                     If hh Mod 2 = 0 Then
-                        ponitY = ponitY + singModel_Hd - UseCommon_distance + Gap_W
+                        ponitY = ponitY + singModel_Hd - UseCommon_distance + Gap_H
                     Else
-                        ponitY = ponitY + singModel_Hd + Gap_W - (TunkoH - (PLY / 2))
+                        ponitY = ponitY + singModel_Hd + Gap_H - (TunkoH - (PLY / 2))
                     End If
                     S1.Move(ponitY, ponitX)
                 End If

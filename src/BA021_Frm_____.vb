@@ -536,39 +536,39 @@ inSVsto:
             SingModel_Wd = (SW + SH) * 2 + InsertSize + H7
             singModel_Hd = TomSize + SL + H1 + H1 + H7
             If Model_W > 1 Then
-                wid_size = ((SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) - (H7 * (Model_W - 1))) + (InsertSize - H7)
+                wid_size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) - (H7 * (Model_W - 1))) + (InsertSize - H7)
             Else
-                wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
             End If
             If Model_H > 2 Then
                 ' (Model_H - Model_H Mod 2) / 2 is the number of row pairs, so 3 rows give 1. One
                 ' UseCommon_distance is taken off for each pair.
-                heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)) - (TomSize - jl21)
+                heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)) - (TomSize - jl21)
             Else
-                heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))
+                heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))
             End If
         ElseIf Me.RadioButton9.Checked = True Then '糊底
             SingModel_Wd = (SW + SH) * 2 + InsertSize + H7
             singModel_Hd = TomSize + SL + H1 + H1 + H7
             If Model_H > 1 Then
-                wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + (InsertSize - H7) - (H7 * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + (InsertSize - H7) - (H7 * (Model_W - 1))
             Else
-                wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) - (H7 * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) - (H7 * (Model_W - 1))
             End If
             If Model_H > 2 Then
-                heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)) - (TomSize - jl21) + (InsertSize - H7)
+                heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2)) - (TomSize - jl21) + (InsertSize - H7)
             Else
-                heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))
+                heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * ((Model_H - (Model_H Mod 2)) / 2))
             End If
         ElseIf Me.RadioButton8.Checked = True Then  '蓋底
             SingModel_Wd = InsertSize + (SW + SH) * 2 + H7
             singModel_Hd = InsertSize + SH + SL + SH + H7
             If Model_H > 1 Then
-                wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) + (InsertSize - H7) - (H7 * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) + (InsertSize - H7) - (H7 * (Model_W - 1))
             Else
-                wid_size = (SingModel_Wd * Model_W) + (Gap_H * (Model_W - 1)) - (H7 * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) - (H7 * (Model_W - 1))
             End If
-            heig_size = (singModel_Hd * Model_H) + (Gap_W * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
+            heig_size = (singModel_Hd * Model_H) + (Gap_H * (Model_H - 1)) - (UseCommon_distance * (Model_H - 1))
         End If
         '計算刀模（長寬是否要轉向)
         If heig_size > wid_size Then

@@ -135,11 +135,11 @@ Partial Public Class B016天地蓋盒frm
         ' 10, SH 3, board 0.15 (SH1 2.7) and insert 1.5: (3 + 2.7 + 1.5) * 2 + 10 = 24.4.
         SingModel_Wd = (SH + SH1 + InsertSize) * 2 + SW
         singModel_Hd = (SH + SH1 + InsertSize) * 2 + SL
-        ' Across the width pieces are spaced by Gap_H, down the height by Gap_W; n pieces take n -
+        ' Across the width pieces are spaced by Gap_W, down the height by Gap_H; n pieces take n -
         ' 1 gaps.
-        Wid_size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+        Wid_size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         ' UseCommon_distance is zero here, so nothing is taken off between rows.
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
         ' Wid_size always ends as the longer side, and TurnTo_Flage records that the two were
         ' swapped.
         If Heig_size > Wid_size Then
