@@ -187,8 +187,8 @@ Public Class DrawMakerFrmBas1
                             Totalmod = modl  '模數
                             ListBox1.Text = str
                             PricesModel = printDoll
+                            PosPrint = TotalModel
                         End If
-                        PosPrint = TotalModel
                     ElseIf printDoll < PricesModel Then
                         Totalmod = modl  '模數
                         ListBox1.Text = str
