@@ -669,7 +669,7 @@ Public Class BA006_Frm_一體成型手提盒型一
         ' By length in cm: over 15 gives 3, between 2 and 15 gives 2, otherwise SL - 0.2.
         If SL > 15 Then
             InsertSize = 3
-        ElseIf SL < 15 And SL > 2 Then
+        ElseIf SL <= 15 And SL > 2 Then
             InsertSize = 2
         Else
             InsertSize = SL - 0.2

@@ -158,7 +158,7 @@ Public Class BA007_Frm_一體成型手提盒型二
         AppraiseNumber = Val(Me.txtAppraiseNumber.Text)
         If SL > 15 Then
             InsertSize = 3
-        ElseIf SL < 15 And SL > 2 Then
+        ElseIf SL <= 15 And SL > 2 Then
             InsertSize = 2
         Else
             InsertSize = SL - 0.2
