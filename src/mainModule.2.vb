@@ -61,6 +61,7 @@ Partial Module mainModule
             Units:=cdrDimensionUnitCentimeters, Placement:=cdrDimensionWithinLine, OutlineWidth:=-1, OutlineColor:=Draw.CreateCMYKColor(100, 0, 100, 0), Arrows:=dimArrow, TextFont:="Arial", TextSize:=12)
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
