@@ -97,6 +97,31 @@ Public Class BoxFormsBTests
         End Using
     End Sub
 
+    ' 橫向間隙 3cm, 直向間隙 0, 紙張間隙留空 (當 0): 紙寬照拼版用的橫向間隙算, 兩模並排也都在紙內
+    <Fact>
+    Public Sub 手提盒一體成型II間隙不同()
+        Using f = 開啟(Of BA007_Frm_一體成型手提盒型二)("手提盒一體成型II糊底型")
+            C(f, "txtGap_W").Text = "30"
+            C(f, "txtPaper_Gap").Text = ""
+            C(f, "txt_SizeRL").Text = "100" : C(f, "txt_SizeDep").Text = "80" : C(f, "txt_SizeHieght").Text = "250"
+            C(f, "ButtonNext").PerformClick()
+            C(f, "ButtonNext").PerformClick()
+            Dim lb = C(f, "ListBox1")
+            lb.SelectedIndex = Enumerable.Range(0, lb.Items.Count).First(Function(i)
+                                                                             lb.SelectedIndex = i
+                                                                             Return C(f, "labModel_W").Text = "2" AndAlso C(f, "labModel_H").Text = "1"
+                                                                         End Function)
+            Assert.Null(訊息(Sub() C(f, "ButtonNext").PerformClick()))
+            Dim svg = IO.File.ReadAllText(IO.Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg"))
+            Dim 頁寬 = Val(Text.RegularExpressions.Regex.Match(svg, "<rect y='-[\d.]+' width='([\d.]+)'").Groups(1).Value)
+            Dim s = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes, 右 = 0.0
+            For i = 1 To s.Count
+                If s(i).Name Like "Dstr_BoxGroup*" Then 右 = Math.Max(右, s(i).LeftX + s(i).SizeWidth)
+            Next
+            Assert.InRange(右, 2 * 37.5 + 3 - 0.01, 頁寬 + 0.01)
+        End Using
+    End Sub
+
     ' 寬 = 2(長+寬) + 糊邊 2; 高 = 底片 2/3 寬 + 高 + 斜蓋 √((寬/2)²+(寬/2)²) + 插舌 2
     <Fact>
     Public Sub 斜蓋盒糊底型()

@@ -25,6 +25,21 @@ Public Class BoxFormsCTests
         End Using
     End Sub
 
+    ' 印量比整數張多一份: 每張 21 模以上時多出的不到 0.05 張, 也要多印一張
+    <Fact>
+    Public Sub 袖套張數有餘數就進位()
+        Using f = 開啟(Of BA010_Frm_袖套)("袖套")
+            繪製(f, "txt_SizeRL", "50", "txt_SizeDep", "30", "txt_SizeHieght", "20")
+            Dim lb = C(f, "ListBox1")
+            Dim k = Enumerable.Range(0, lb.Items.Count).First(Function(i) Val(lb.Items(i).Split(" "c)(3)) >= 21)
+            Dim n = Val(lb.Items(k).Split(" "c)(3))
+            C(f, "txtAppraiseNumber").Text = CStr(n * 100 + 1)
+            lb.SelectedIndex = -1
+            lb.SelectedIndex = k
+            Assert.Equal({"0", "101"}, {C(f, "labLin").Text, C(f, "LabPaper").Text})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub 裝瓶盒()
         Using f = 開啟(Of BA011_Frm_裝瓶盒)("裝瓶盒")
