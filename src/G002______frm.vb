@@ -192,6 +192,7 @@ Partial Public Class G002左右支架型二frm
         For i = 1 To 15
             For J = 1 To 15
                 modl = 計算A(i, J, PaperW, PaperH, Lin1, Paper1)
+                If modl = 0 Then Exit For
 
                 ' Both the press limits are inclusive. Val gives 0 for an empty box, so an empty
                 ' maximum lets no layout through.
@@ -245,6 +246,7 @@ Partial Public Class G002左右支架型二frm
                     End If
                 End If
             Next
+            If modl = 0 Then Exit For
         Next
 
         ' If no layout fit, Printprice stays 0 and these labels show the empty slot 0.

@@ -131,6 +131,7 @@ Partial Public Class G003_左右_支架型三frm
         For Xx = 1 To 15
             For Y = 1 To 15
                 modl = 計算A(Xx, Y, graphic, paper, Lin1, Paper1)
+                If modl = 0 Then Exit For
                 ' All four press limits are inclusive. A layout exactly at the maximum or minimum
                 ' size still fits.
                 If graphic <= Maxgraphic And paper <= Maxpaper And graphic >= Mimpagw And paper >= Minpaper Then
@@ -181,6 +182,7 @@ Partial Public Class G003_左右_支架型三frm
                     End If
                 End If
             Next
+            If modl = 0 Then Exit For
         Next
 
         ' When no layout fits, ListBoxIndex stays 0, so these labels read slot 0 of each array.
