@@ -220,10 +220,10 @@ Partial Public Class B016天地蓋盒frm
             Case 0
                 ' The application unit is set before CreateDocument, and the new document is then
                 ' given the same unit.
-                Draw.Unit = 4
+                Draw.Unit = cdrCentimeter
                 doc1 = Draw.CreateDocument
                 If PageName <> "" Then Draw.ActivePage.Name = PageName
-                doc1.Unit = 4
+                doc1.Unit = cdrCentimeter
                 doc1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
             Case 1
                 doc1.AddPages(1)

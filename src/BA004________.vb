@@ -61,7 +61,7 @@ Public Class BA008_Frm_塑膠提把手提盒
             SetNewPage()
             WindowState = FormWindowState.Minimized
             '設定紙張單位
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             DOC1.MasterPage.SetSize(Wid_Size, Heig_Size)
             Draw.ActivePage.Layers(My.Resources.尺寸台紙).Activate()
             ' The label shows the box size back in mm.

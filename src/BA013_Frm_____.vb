@@ -73,10 +73,10 @@ Public Class BA013_Frm_開窗蓋盒
             ' With isPicture True only the sizes and tiling direction are refreshed; the sheet
             ' counts are left unchanged.
             Call 計算A(Val(Me.labModel_W.Text), Val(Me.labModel_H.Text), pppw, ppph, Lin1, Paper1, True)
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             Dim spage
             spage = Draw.CreateDocument
-            spage.Unit = 4
+            spage.Unit = cdrCentimeter
 
             spage.MasterPage.SetSize(Wid_Size, Heig_size)
             LR1 = spage.Pages(1).CreateLayer(My.Resources.尺寸台紙)

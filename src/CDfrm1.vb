@@ -73,7 +73,7 @@ Public Class CDfrm1
         X1 = 0 : Y1 = 0 : ''' 基準點參數
         ' The application and the document get the same unit, so W1, H1 and all later coordinates
         ' are read in one unit.
-        Draw.Unit = 4 : doc1 = Draw.CreateDocument : doc1.Unit = 4
+        Draw.Unit = cdrCentimeter : doc1 = Draw.CreateDocument : doc1.Unit = cdrCentimeter
         doc1.MasterPage.SetSize(W1, H1) : LR1 = doc1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
         If Me.CheckBox6.Checked = True And Me.CheckBox7.Checked = True Then
             If Me.CheckBox5.Checked = True Then

@@ -95,9 +95,9 @@ Public Class DrawMakerFrmBas1
 
     Sub SetNewPage()
         '--------改變輸出單位
-        Draw.Unit = 4
+        Draw.Unit = cdrCentimeter
         DOC1 = Draw.CreateDocument
-        DOC1.Unit = 4
+        DOC1.Unit = cdrCentimeter
         DOC1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
     End Sub
 

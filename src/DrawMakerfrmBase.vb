@@ -47,9 +47,9 @@ Public Class DrawMakerfrmBase
     Sub SetNewPage()
         ''''''''圖層'''''
         With Draw
-            .Unit = 4
+            .Unit = cdrCentimeter
             DOC1 = .CreateDocument()  ''''需改變尺吋時，必須有此句
-            DOC1.Unit = 4 ''一定要有
+            DOC1.Unit = cdrCentimeter ''一定要有
             LR1 = DOC1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
         End With
     End Sub

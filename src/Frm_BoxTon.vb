@@ -92,9 +92,9 @@ Public Class BA012_Frm_立體摺邊盒
             Dim TmpL, TmpP As Single
             TmpL = 0 : TmpP = 0
             計算A(Val(labModel_W.Text), Val(labModel_H.Text), TmpL, TmpP, Lin1, Paper1, True)
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             aDoc = Draw.CreateDocument
-            aDoc.Unit = 4
+            aDoc.Unit = cdrCentimeter
             aDoc.MasterPage.SetSize(Wid_Size, Heig_Size)
             aLayer = aDoc.Pages(1).CreateLayer(My.Resources.尺寸台紙)
             Dim bliX As Single = 0.3, bliy As Single = -1

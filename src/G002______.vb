@@ -127,12 +127,12 @@ Partial Public Class G002左右支架型二frm
                 Exit Sub
             End If
 
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             S0 = Draw.CreateDocument
 
             ' The document gets the same unit as the application before SetSize, so page size and
             ' moves use the units 計算 produces.
-            S0.Unit = 4
+            S0.Unit = cdrCentimeter
 
             S0.MasterPage.SetSize(Wid_Size, Heig_Size)
 

@@ -42,7 +42,7 @@ Partial Public Class G003_左右_支架型三frm : Inherits DrawMakerfrmBase
                 Exit Sub
             End If
             Call SetNewPage()
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             oRange = Draw.activedocument
             oRange.MasterPage.SetSize(Wid_Size, Heig_Size)
             Dim Trim_D As Single, Bleed_D As Single

@@ -102,10 +102,10 @@ Public Class G013格板襯底frm
                 Me.WindowState = FormWindowState.Normal
                 Exit Sub
             End If
-            Draw.Unit = 4 '設定繪圖單位為mm
+            Draw.Unit = cdrCentimeter
 
             MasterPage = Draw.CreateDocument  '建立新檔
-            MasterPage.Unit = 4
+            MasterPage.Unit = cdrCentimeter
 
             MasterPage.MasterPage.SetSize(Wid_size, Heig_size)
 

@@ -62,9 +62,9 @@ Public Class GA001_Frm_左右支架型一
             Me.WindowState = FormWindowState.Minimized
             計算A(Val(labModel_W.Text), Val(labModel_H.Text), TopX1, TopY1, Lin1, Paper1, True)
             ' Document and page must use the same unit as the centimetre values from 計算A.
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             LayOut = Draw.CreateDocument
-            LayOut.Unit = 4
+            LayOut.Unit = cdrCentimeter
             LayOut.MasterPage.SetSize(Wid_Size, Heig_Size)
             '----建立模圖層---建立旋轉群組
             '建立設定文字層

@@ -74,9 +74,9 @@ Public Class GA003_Frm_隔板襯底
             WindowState = System.Windows.Forms.FormWindowState.Minimized
             計算A(Val(labModel_W.Text), Val(labModel_H.Text), TotalX, totalH, Lin1, Paper1, True)
 
-            Draw.Unit = 4
+            Draw.Unit = cdrCentimeter
             Dim MyDoc As Object = Draw.CreateDocument
-            MyDoc.Unit = 4
+            MyDoc.Unit = cdrCentimeter
             MyDoc.MasterPage.SetSize(Wid_size, Heig_size)
             lr1 = MyDoc.Pages(1).CreateLayer(My.Resources.尺寸台紙)
 

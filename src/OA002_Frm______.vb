@@ -25,7 +25,7 @@ Public Class OA002_Frm_物件裁切線
       Dim sXX, sYY, wx, wy As Single
       ' Position and size are read here, before the optional delete below, so the marks still
       ' follow the deleted box's bounds.
-      Draw.ActiveDocument.Unit = 4
+      Draw.ActiveDocument.Unit = cdrCentimeter
       sXX = oShapeRange.LeftX
       sYY = oShapeRange.TopY
       wx = oShapeRange.SizeWidth
@@ -53,12 +53,12 @@ Public Class OA002_Frm_物件裁切線
       End If
 
       '單位
-      Draw.Unit = 4
+      Draw.Unit = cdrCentimeter
 
       Dim cDoc
       cDoc = Draw.ActiveDocument
 
-      cDoc.Unit = 4
+      cDoc.Unit = cdrCentimeter
 
       '寫入
       '   1

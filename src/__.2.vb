@@ -71,9 +71,9 @@ Public Class 書衣frm
         滾 = 0
         翻 = pH
 
-        Draw.Unit = 4
+        Draw.Unit = cdrCentimeter
         doc1 = Draw.CreateDocument
-        doc1.Unit = 4
+        doc1.Unit = cdrCentimeter
         doc1.MasterPage.SetSize(寬, pH)
         lr1 = doc1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
 

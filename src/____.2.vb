@@ -44,9 +44,9 @@ Public Class 光碟圓標frm
         zw = -(outer_a / 2)
         zh = -(outer_b / 2)
         '==========================================
-        Draw.Unit = 4	   'cdrMillimeter
+        Draw.Unit = cdrCentimeter
         doc1 = Draw.CreateDocument
-        doc1.Unit = 4 'cdrMillimeter 
+        doc1.Unit = cdrCentimeter
         doc1.MasterPage.SetSize(outer_a, outer_b)
         lr1 = doc1.Pages(1).CreateLayer(My.Resources.尺寸台紙)
         With Corelshell

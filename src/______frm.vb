@@ -58,9 +58,9 @@ Public Class 卷宗夾摺邊型frm
         Select Case RL
             Case 0
 
-                Draw.Unit = 4
+                Draw.Unit = cdrCentimeter
                 doc1 = Draw.CreateDocument
-                doc1.Unit = 4
+                doc1.Unit = cdrCentimeter
                 ' Later code finds these layers by the same resource names, so the names must
                 ' match. Only the last layer stays in lr1.
                 lr1 = doc1.Pages(1).CreateLayer(My.Resources.製稿圖層)
