@@ -130,9 +130,7 @@ Public Class BA011_Frm_裝瓶盒
         SH = Val(txt_SizeDep.Text) / 10     '高
         SR = Val(txt_Size2Side.Text) / 10   '圓孔直徑
         InsDep = Val(Txt_SizeInHeight.Text) / 10 '挿舌深度
-        ' Unlike the Val calls around it, this converts the text directly, so non-numeric text
-        ' raises an exception instead of reading as 0.
-        Paper_Gap = Me.txtPaper_Gap.Text / 10
+        Paper_Gap = Val(Me.txtPaper_Gap.Text) / 10
         '----咬口 
         Dim usersMeasureUnit As String = bLabPrintUnit
         ' If the unit matches none of the cases, Grip_Size keeps its previous value.
@@ -188,16 +186,16 @@ Public Class BA011_Frm_裝瓶盒
         SingModel_Wd = (SH + SW) * 2 + InsertSize - Walensize '算單模寬
         ' Two tuck segments plus the body length. Example: (1+3.9+1)*2+10 = 21.8 cm.
         singModel_Hd = (InsDep + (SH - B_Size) + InsDep) * 2 + SL '算單模高
-        ' With more than one column, one extra glue-flap width is allowed for the even rows, which
+        ' With more than one column or row, one extra glue-flap width is allowed for the even rows, which
         ' 拼版 shifts by InsertSize.
-        If Model_W > 1 Then
-            Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1) + InsertSize
+        If Model_W > 1 Or Model_H > 1 Then
+            Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1) + InsertSize
         Else
-            Wid_Size = SingModel_Wd * Model_W + Gap_H * (Model_W - 1)
+            Wid_Size = SingModel_Wd * Model_W + Gap_W * (Model_W - 1)
         End If
 
-        ' Example: singModel_Hd=21.8, Model_H=2, Gap_W=0 gives 43.6-4.1 = 39.5 cm.
-        Heig_size = singModel_Hd * Model_H + Gap_W * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
+        ' Example: singModel_Hd=21.8, Model_H=2, Gap_H=0 gives 43.6-4.1 = 39.5 cm.
+        Heig_size = singModel_Hd * Model_H + Gap_H * (Model_H - 1) - UseCommon_distance * (Model_H - 1)
 
         ' The sheet is kept landscape (width ≥ height). TurnTo_Flage makes 開始繪製 lay out with 拼版轉向
         ' instead of 拼版.
@@ -256,9 +254,9 @@ Public Class BA011_Frm_裝瓶盒
                 Case Else : pmw = 公分轉台寸(Wid_Size, 3) : pmh = 公分轉台寸(Heig_size, 3)
             End Select
             Dim AR1 As Double
-            ' Sheets = quantity / boxes per sheet, kept to one decimal. Any non-zero tenth rounds
-            ' up: 1000/3 = 333.3 becomes 333.3-0.3+1 = 334.
-            AR1 = Val(Format(AppraiseNumber / (Model_W * Model_H), "#######.#"))
+            ' Sheets = quantity / boxes per sheet. Any remainder rounds up: 1000/3 = 333.3 becomes
+            ' 334.
+            AR1 = Math.Ceiling(AppraiseNumber / (Model_W * Model_H))
             If (AR1 * 10) Mod 10 <> 0 Then '算印數的尾數無條件進入 1 
                 AR1 = AR1 - ((AR1 * 10) Mod 10) / 10 + 1
             End If
@@ -536,10 +534,11 @@ Public Class BA011_Frm_裝瓶盒
             CX(20) = Ax(24) : CY(20) = Ay(24)
         End If
 
-        ' CX/CY 21–22 and 25–28 are filled only by 繪製內襯 (case 0 and the mirrored case), so both
+        ' CX/CY 21–28 are filled only by 繪製內襯 (case 0 and the mirrored case), so both
         ' 繪製內襯 calls must run before K_Line().
         LineGO1(CX, CY, 19, 20, 1)    '--第一側襯
         LineGO1(CX, CY, 21, 22, 1)    '第二側襯
+        LineGO1(CX, CY, 23, 24, 1)
         sX.Curve.CopyAssign(crv) : sX.Fill.ApplyNoFill : sX.Name = "Dstr_Boxk_Line"
         SetOutLineColor(1, sX)
 
