@@ -185,9 +185,9 @@ Public Class G013格板襯底frm
         Gap_W = Val(txtGap_W.Text) / 10
         Gap_H = Val(txtGap_H.Text) / 10
         AppraiseNumber = Val(txtAppraiseNumber.Text)
-        ' One model's width. For example, Sw = 20, SH = 5, B = 1 and sh1 = 3 give 20 + 2 × (5 + 1
-        ' + 3) = 38 cm.
-        SingModel_Wd = Sw + (SH + B + sh1) * 2
+        ' One model's width, as 格板襯底 draws it. For example, Sw = 20, SH = 5, A = 2, C = 3 and
+        ' B = 1 give 20 + 2 × (5 + 2 + 3 - 1) = 38 cm.
+        SingModel_Wd = Sw + (SH + A + C - B) * 2
         singModel_Hd = SL1 + A + B_Size + SH + sh1
         UseCommon_distance = 0
 
@@ -265,7 +265,7 @@ Public Class G013格板襯底frm
         Gap_W = Val(txtGap_W.Text) / 10
         Gap_H = Val(txtGap_H.Text) / 10
         AppraiseNumber = Val(txtAppraiseNumber.Text)
-        SingModel_Wd = Sw + (SH + B + sh1) * 2
+        SingModel_Wd = Sw + (SH + A + C - B) * 2
         singModel_Hd = SL1 + A + B_Size + SH + sh1
         UseCommon_distance = 0
         ' All sizes here are in cm, because the text boxes are read as mm and divided by 10.
@@ -339,7 +339,7 @@ Public Class G013格板襯底frm
 
         ' Traces the outline as 28 corners plus a closing point. Ax and Ay are sized 30 to hold
         ' indexes 1 to 29. With Movey = A + Paper_Gap, Ay(1) works out to -Paper_Gap.
-        Ax(1) = X - Movex + SH + sh1 + B : Ay(1) = Y - Movey + A
+        Ax(1) = X - Movex + SH + A + C - B : Ay(1) = Y - Movey + A
         Ax(2) = Ax(1) : Ay(2) = Ay(1) + A
         Ax(3) = Ax(2) + B : Ay(3) = Ay(2)
         Ax(4) = Ax(3) - C : Ay(4) = Ay(3)

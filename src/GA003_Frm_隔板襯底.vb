@@ -95,7 +95,7 @@ Public Class GA003_Frm_隔板襯底
     End Sub
 #Region "格板襯底"
     Public Sub 格板襯底()
-        Ax(1) = X - Movex + SH + sh1 + B
+        Ax(1) = X - Movex + SH + A + C - B
         ' Movey already contains A, so Ay(1) lands at Y - Paper_Gap.
         Ay(1) = Y - Movey + A
         Ax(2) = Ax(1)
@@ -394,7 +394,7 @@ Public Class GA003_Frm_隔板襯底
         AppraiseNumber = Val(txtAppraiseNumber.Text)
         ' With the load defaults (outer 300 x 220 x 80 mm, inner 280 x 200 x 60 mm) SH=8, sh1=6,
         ' Sw=30, B=1, A=2, SL1=20 and B_Size=2, giving a piece 60 x 38 cm.
-        SingModel_Wd = Sw + ((SH + B + sh1) * 2) '單體寬度
+        SingModel_Wd = Sw + ((SH + A + C - B) * 2) '單體寬度
         singModel_Hd = SL1 + A + B_Size + SH + sh1  '單體高度
         UseCommon_distance = 0 '壓線距離  mark打開
         Wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))

@@ -112,8 +112,7 @@ Public Class BoxFormsBTests
                                                                              Return C(f, "labModel_W").Text = "2" AndAlso C(f, "labModel_H").Text = "1"
                                                                          End Function)
             Assert.Null(訊息(Sub() C(f, "ButtonNext").PerformClick()))
-            Dim svg = IO.File.ReadAllText(IO.Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg"))
-            Dim 頁寬 = Val(Text.RegularExpressions.Regex.Match(svg, "<rect y='-[\d.]+' width='([\d.]+)'").Groups(1).Value)
+            Dim 頁寬 = 紙()(0)
             Dim s = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes, 右 = 0.0
             For i = 1 To s.Count
                 If s(i).Name Like "Dstr_BoxGroup*" Then 右 = Math.Max(右, s(i).LeftX + s(i).SizeWidth)

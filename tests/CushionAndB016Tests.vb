@@ -39,11 +39,13 @@ Public Class CushionAndB016Tests
     Public Sub 盒內襯底()
         Using f = 開啟(Of GA003_Frm_隔板襯底)(My.Resources.盒內襯底)
             輸入(f, "txt_SizeRL", "300", "txt_SizeDep", "220", "txt_SizeHieght", "80", "TextBoxSW", "260", "TextBoxSL", "180", "TextBoxSR", "50")
-            繪製(f)
-            ' 高 = 內深 + 高差 + 深差 + 外高 + 內高; 寬 = 左右 + 兩側 (外高 + 內高), 不超過單模寬 (再加兩個半邊寬差)
+            間隙拼版(f, "0", "0", "1x1")
+            ' 高 = 內深 + 高差 + 深差 + 外高 + 內高; 寬 = 左右 - 兩個半邊寬差 + 兩側 (內高 + 高差 + 外高)
             Dim s = 圖層().Shapes("Dstr_BoxGroup")
-            Assert.Equal(18 + 3 + 4 + 8 + 5, Math.Min(s.SizeWidth, s.SizeHeight), 3)
-            Assert.InRange(CDbl(Math.Max(s.SizeWidth, s.SizeHeight)), 30 + 2 * (8 + 5), 30 + 2 * (8 + 2 + 5))
+            兩邊(s, 18 + 3 + 4 + 8 + 5, 30 - 2 * 2 + 2 * (5 + 3 + 8))
+            ' 紙張間隙與咬口 0: 紙就是這一模的大小, 從紙邊開始
+            Assert.Equal({0, 0, 58, 38}, 拼版外框(圖層()).Select(Function(v) Math.Round(v, 3)))
+            Assert.Equal({58, 38}, 紙().Select(Function(v) Math.Round(v, 3)))
         End Using
     End Sub
 

@@ -35,6 +35,36 @@ Public Module 測試環境
         Next
     End Sub
 
+    ' 紙張的寬與高 (公分): CorelDRAW 替身寫出的 SVG 的頁框
+    Public Function 紙() As Double()
+        Dim m = Text.RegularExpressions.Regex.Match(File.ReadAllText(Path.Combine(輸出資料夾, Draw.ActiveDocument.Name & ".svg")), "<rect y='-([\d.]+)' width='([\d.]+)'")
+        Return {Val(m.Groups(2).Value), Val(m.Groups(1).Value)}
+    End Function
+
+    ' 印刷設定頁填入橫向與直向間隙 (mm), 紙張間隙與咬口清為 0 (咬口在下一步帶入機台之後才改), 分析後點選 "橫x直" 的排版, 繪製稿件
+    Public Function 間隙拼版(ByVal f As Form, ByVal 橫 As String, ByVal 直 As String, ByVal 模 As String) As Object
+        C(f, "ButtonNext").PerformClick()
+        C(f, "txtGap_W").Text = 橫 : C(f, "txtGap_H").Text = 直 : C(f, "txtPaper_Gap").Text = "0" : C(f, "txtGrip_Size").Text = "0"
+        C(f, "ButtonNext").PerformClick()
+        Dim lb As ListBox = C(f, "ListBox1")
+        lb.SelectedIndex = Enumerable.Range(0, lb.Items.Count).First(Function(i)
+                                                                         lb.SelectedIndex = i
+                                                                         Return C(f, "labModel_W").Text & "x" & C(f, "labModel_H").Text = 模
+                                                                     End Function)
+        Assert.Null(訊息(Sub() C(f, "ButtonNext").PerformClick()))
+        Return Draw.ActivePage.Layers(My.Resources.尺寸台紙)
+    End Function
+
+    ' 拼版各模 (Dstr_BoxGroup*) 合起來的外框: 左, 下, 右, 上
+    Public Function 拼版外框(ByVal ly As Object) As Double()
+        Dim b = {Double.MaxValue, Double.MaxValue, Double.MinValue, Double.MinValue}
+        For i = 1 To ly.Shapes.Count
+            Dim s = ly.Shapes(i)
+            If s.Name Like "Dstr_BoxGroup*" Then b = {Math.Min(b(0), s.LeftX), Math.Min(b(1), s.TopY - s.SizeHeight), Math.Max(b(2), s.LeftX + s.SizeWidth), Math.Max(b(3), s.TopY)}
+        Next
+        Return b
+    End Function
+
     Public Function C(ByVal f As Form, ByVal n As String) As Object
         Return f.Controls.Find(n, True)(0)
     End Function
