@@ -415,7 +415,7 @@ Public Class BA003_Frm_上掀式展示盒
             If modpage = 1 Then
                 W_multi = 0
             Else
-                W_multi = W_multi + SingModel_Wd - UseCommon_distance
+                W_multi = W_multi + SingModel_Wd - UseCommon_distance + Gap_W
             End If
 
             If modl = 1 Then
@@ -452,7 +452,7 @@ Public Class BA003_Frm_上掀式展示盒
                     End If
                     s2.Name = "Dstr_BoxGroup" & modl
                     '將右邊展開圖移動到定位,將群組整理好
-                    H_multi = H_multi + singModel_Hd + Gap_W
+                    H_multi = H_multi + singModel_Hd + Gap_H
                     s2.Move(H_multi, W_multi)
                 End If
             Next modl
@@ -974,7 +974,7 @@ Public Class BA003_Frm_上掀式展示盒
         Call LineGO1(Ax, Ay, 23, 24, 1)
         Call LineGO1(Ax, Ay, 18, 21, 1)
 
-        If TongBuckChkBox.Checked = True Then
+        If TongBuckChkBox.Checked = True And RadioButton6.Checked = False Then
             Call LineGO1(Klinex, kliney, 1, 2, 1)
         End If
         Call LineGO1(Ax, Ay, 66, 67, 1)

@@ -101,14 +101,28 @@ Public Class BoxFormsATests
         End Using
     End Sub
 
-    ' 加舌扣時舌扣孔 (InsertBox3) 在一模的群組內, 每一模都有
-    <Fact>
-    Sub 上掀式展示盒舌扣孔()
-        Using f = 開啟(Of BA003_Frm_上掀式展示盒)("上掀式展示盒標準型")
+    ' 加舌扣時舌扣孔 (InsertBox3) 在一模的群組內, 每一模都有. 內插型沒有舌扣: 不畫舌扣孔, 摺線也沒有舌扣那一段 (沒有長 0 的線)
+    <Theory, InlineData("上掀式展示盒標準型", True), InlineData("上掀式展示盒內插型", False)>
+    Sub 上掀式展示盒舌扣孔(項目 As String, 舌扣 As Boolean)
+        Using f = 開啟(Of BA003_Frm_上掀式展示盒)(項目)
             C(f, "TongBuckChkBox").Checked = True
             Dim L = 繪製(f, "200", "150", "40")
             Assert.Equal(Val(C(f, "labModel_W").Text) * Val(C(f, "labModel_H").Text), L.Shapes.Count - 1)
-            Assert.NotNull(L.Shapes("Dstr_BoxGroup").Shapes("InsertBox3"))
+            Dim g = L.Shapes("Dstr_BoxGroup")
+            Assert.Equal(舌扣, Enumerable.Range(1, g.Shapes.Count).Any(Function(i) g.Shapes(i).Name = "InsertBox3"))
+            Assert.DoesNotContain(段(g.Shapes("Dstr_Boxk_Line")), Function(s) s(0) = s(2) And s(1) = s(3))
+        End Using
+    End Sub
+
+    ' 轉向拼版 (一模直放, 排成 3 列 2 直), 橫向間隙 3cm, 直向間隙 0, 紙張間隙與咬口 0: 各模合起來剛好是紙寬, 紙高少底摺紙邊 0.5
+    <Fact>
+    Sub 上掀式展示盒轉向拼版間隙()
+        Using f = 開啟(Of BA003_Frm_上掀式展示盒)("上掀式展示盒標準型")
+            C(f, "txt_SizeRL").Text = "100" : C(f, "txt_SizeDep").Text = "60" : C(f, "txt_SizeHieght").Text = "30"
+            Dim L = 間隙拼版(f, "30", "0", "2x3")
+            Assert.Equal(6, L.Shapes.Count - 1)
+            Dim p = 紙()
+            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(L).Select(Function(v) Math.Round(v, 2)))
         End Using
     End Sub
 
