@@ -276,7 +276,7 @@ Public Class BA015_Frm_上掀式黏貼盒1
             If i = 1 Then
                 SH = 0
             Else
-                SH = SH + singModel_Hd + Gap_W - UseCommon_distance
+                SH = SH + singModel_Hd + Gap_H - UseCommon_distance
             End If
 
             SW = 0
@@ -334,7 +334,7 @@ Public Class BA015_Frm_上掀式黏貼盒1
         For i = 1 To Model_H '總共有幾排
 
             If i > 1 Then
-                SH = SH + singModel_Hd + Gap_W - UseCommon_distance
+                SH = SH + singModel_Hd + Gap_H - UseCommon_distance
             Else
                 SH = 0
             End If
@@ -356,7 +356,7 @@ Public Class BA015_Frm_上掀式黏貼盒1
 
                 Else
 
-                    SW = SW + (SingModel_Wd) + Gap_H
+                    SW = SW + (SingModel_Wd) + Gap_W
                     s2 = Draw.ActivePage.Layers(My.Resources.尺寸台紙).Shapes("Dstr_BoxGroup").Duplicate
                     s2.Name = "Dstr_BoxGroup" & modl
                     If i Mod 2 = 0 Then

@@ -121,6 +121,17 @@ Public Class BoxFormsCTests
         End Using
     End Sub
 
+    ' 2 列 2 直, 橫向間隙 3cm, 直向間隙 0, 紙張間隙與咬口 0: 各模合起來剛好是紙寬, 紙高少底摺紙邊 0.5 (長 30 寬 5 的一模直放, 轉向拼版)
+    <Theory, InlineData("180", "120", "40", "25"), InlineData("300", "50", "30", "20")>
+    Public Sub 上掀式黏貼盒間隙不同(長 As String, 寬 As String, 高 As String, 邊 As String)
+        Using f = 開啟(Of BA015_Frm_上掀式黏貼盒1)("上掀式黏貼盒")
+            C(f, "txt_SizeRL").Text = 長 : C(f, "txt_SizeDep").Text = 寬 : C(f, "txt_SizeHieght").Text = 高 : C(f, "txt_Size2Side").Text = 邊
+            Dim ly = 間隙拼版(f, "30", "0", "2x2")
+            Dim p = 紙()
+            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(ly).Select(Function(v) Math.Round(v, 2)))
+        End Using
+    End Sub
+
     ' 轉向拼版: 每一模只有一份 (原稿不再多複製一份疊在自己上面)
     <Fact>
     Public Sub 上掀式黏貼盒轉向拼版()
