@@ -269,6 +269,10 @@ Public Class BA021_Frm_心型鎖盒
             KLineX(32) = AX(23) : KLineY(32) = AY(22)
             KLineX(33) = AX(22) : KLineY(33) = AY(22)
             Call LineGO1(KLineX, KLineY, 29, 33, 1)
+            If Me.RadioButton9.Checked = True Then
+                Call LineGO1(KLineX, KLineY, 35, 36, 1)
+                Call LineGO1(KLineX, KLineY, 37, 38, 1)
+            End If
         End If
         sX.Curve.CopyAssign(crv)
         sX.Fill.ApplyNoFill()
@@ -535,10 +539,10 @@ inSVsto:
         If Me.RadioButton7.Checked = True Then '插底
             SingModel_Wd = (SW + SH) * 2 + InsertSize + H7
             singModel_Hd = TomSize + SL + H1 + H1 + H7
-            If Model_W > 1 Then
+            If Model_H > 1 Then
                 wid_size = ((SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) - (H7 * (Model_W - 1))) + (InsertSize - H7)
             Else
-                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1))
+                wid_size = (SingModel_Wd * Model_W) + (Gap_W * (Model_W - 1)) - (H7 * (Model_W - 1))
             End If
             If Model_H > 2 Then
                 ' (Model_H - Model_H Mod 2) / 2 is the number of row pairs, so 3 rows give 1. One

@@ -117,6 +117,28 @@ Public Class BoxFormsDTests
         End Using
     End Sub
 
+    ' 插底一直兩列: 第二列轉 180 度並移開 插舌 - H7, 紙也要加上這一段 (紙張間隙與咬口 0: 各模合起來剛好是紙寬, 紙高少底摺紙邊 0.5)
+    <Fact>
+    Public Sub 心形鎖盒插底型一直兩列()
+        Using f = 開啟(Of BA021_Frm_心型鎖盒)("心形鎖盒插底型")
+            C(f, "txt_SizeRL").Text = "120" : C(f, "txt_SizeDep").Text = "150"
+            Dim ly = 間隙拼版(f, "0", "0", "1x2"), p = 紙()
+            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(ly).Select(Function(v) Math.Round(v, 2)))
+        End Using
+    End Sub
+
+    ' 心形鎖盒糊底型比插底型多畫自己糊底的兩條 45 度摺線 (寬 10: 各長 5 x 5)
+    <Fact>
+    Public Sub 心形鎖盒糊底摺線()
+        Dim 斜線 = Function(項目 As String)
+                     Using f = 開啟(Of BA021_Frm_心型鎖盒)(項目)
+                         Dim k = 畫(f, Nothing, "txt_SizeRL", "100", "txt_SizeDep", "150").Shapes("Dstr_BoxGroup").Shapes("Dstr_Boxk_Line")
+                         Return BoxFormsATests.段(k).Where(Function(s) Math.Round(Math.Abs(s(2) - s(0)), 2) = 5 And Math.Round(Math.Abs(s(3) - s(1)), 2) = 5).Count
+                     End Using
+                 End Function
+        Assert.Equal(斜線("心形鎖盒插底型") + 2, 斜線("心形鎖盒糊底型"))
+    End Sub
+
     <Fact>
     Public Sub 吊掛盒型二()
         Using f = 開啟(Of BA022_Frm_吊掛盒型二)("吊掛盒型二插底型")
