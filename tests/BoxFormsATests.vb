@@ -121,8 +121,7 @@ Public Class BoxFormsATests
             C(f, "txt_SizeRL").Text = "100" : C(f, "txt_SizeDep").Text = "60" : C(f, "txt_SizeHieght").Text = "30"
             Dim L = 間隙拼版(f, "30", "0", "2x3")
             Assert.Equal(6, L.Shapes.Count - 1)
-            Dim p = 紙()
-            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(L).Select(Function(v) Math.Round(v, 2)))
+            排滿紙(L, 0.5)
         End Using
     End Sub
 

@@ -126,9 +126,7 @@ Public Class BoxFormsCTests
     Public Sub 上掀式黏貼盒間隙不同(長 As String, 寬 As String, 高 As String, 邊 As String)
         Using f = 開啟(Of BA015_Frm_上掀式黏貼盒1)("上掀式黏貼盒")
             C(f, "txt_SizeRL").Text = 長 : C(f, "txt_SizeDep").Text = 寬 : C(f, "txt_SizeHieght").Text = 高 : C(f, "txt_Size2Side").Text = 邊
-            Dim ly = 間隙拼版(f, "30", "0", "2x2")
-            Dim p = 紙()
-            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(ly).Select(Function(v) Math.Round(v, 2)))
+            排滿紙(間隙拼版(f, "30", "0", "2x2"), 0.5)
         End Using
     End Sub
 

@@ -122,8 +122,7 @@ Public Class BoxFormsDTests
     Public Sub 心形鎖盒插底型一直兩列()
         Using f = 開啟(Of BA021_Frm_心型鎖盒)("心形鎖盒插底型")
             C(f, "txt_SizeRL").Text = "120" : C(f, "txt_SizeDep").Text = "150"
-            Dim ly = 間隙拼版(f, "0", "0", "1x2"), p = 紙()
-            Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 0.5, 2)}, 拼版外框(ly).Select(Function(v) Math.Round(v, 2)))
+            排滿紙(間隙拼版(f, "0", "0", "1x2"), 0.5)
         End Using
     End Sub
 

@@ -43,8 +43,8 @@ Public Class CushionAndB016Tests
             ' 高 = 內深 + 高差 + 深差 + 外高 + 內高; 寬 = 左右 - 兩個半邊寬差 + 兩側 (內高 + 高差 + 外高)
             Dim s = 圖層().Shapes("Dstr_BoxGroup")
             兩邊(s, 18 + 3 + 4 + 8 + 5, 30 - 2 * 2 + 2 * (5 + 3 + 8))
-            ' 紙張間隙與咬口 0: 紙就是這一模的大小, 從紙邊開始
-            Assert.Equal({0, 0, 58, 38}, 拼版外框(圖層()).Select(Function(v) Math.Round(v, 3)))
+            ' 紙就是這一模的大小 (沒有底摺紙邊)
+            排滿紙(圖層(), 0)
             Assert.Equal({58, 38}, 紙().Select(Function(v) Math.Round(v, 3)))
         End Using
     End Sub

@@ -65,6 +65,12 @@ Public Module 測試環境
         Return b
     End Function
 
+    ' 紙張間隙與咬口 0 時, 各模合起來從紙的左下角起, 剛好是紙寬, 紙高只少下邊留白 (底摺紙邊)
+    Public Sub 排滿紙(ByVal ly As Object, ByVal 留白 As Double)
+        Dim p = 紙()
+        Assert.Equal({0, 0, Math.Round(p(0), 2), Math.Round(p(1) - 留白, 2)}, 拼版外框(ly).Select(Function(v) Math.Round(v, 2)))
+    End Sub
+
     Public Function C(ByVal f As Form, ByVal n As String) As Object
         Return f.Controls.Find(n, True)(0)
     End Function
